@@ -1,0 +1,13 @@
+Public Class eLimit
+    Public Limits As String
+    ''' <summary>
+    ''' Modal; returns only after the limits dialog, owned by frm_Conlist, closes.
+    ''' </summary>
+    Public Sub StartLimitEdit()
+        Dim fl As frmLimits
+
+        fl = New frmLimits(Limits)
+
+        fl.ShowDialog(mdlMain.frm_Conlist)
+    End Sub
+End Class

@@ -1,0 +1,16 @@
+using System.Windows.Forms;
+
+namespace FENRALIX
+{
+    internal class SomeClass : Control
+    {
+        /// <summary>
+        /// Always returns 1, whatever the control's state.
+        /// </summary>
+        public int dummy()
+        {
+            int i = 1;
+            return i;
+        }
+    }
+}
