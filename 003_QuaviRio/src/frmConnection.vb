@@ -1,7 +1,7 @@
 Imports SONetClient
 Imports SoConfigFile
 Imports PropertyT
-Imports SOAudioConfNS.SoAudioConf
+Imports SoAudioConf
 Imports SoSteth
 
 Public Class frmConnection

@@ -92,7 +92,7 @@ Public Class frmSetup
         lstBitsPerSample.Text = "16"
     End Sub
 
-    Private Sub lstData_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstBitsPerSample.TextChanged, lstBufferSize.TextChanged
+    Private Sub lstData_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstBitsPerSample.TextChanged, lstBufferSize.TextChanged, lstSamplesPerSecond.TextChanged
         Dim samples As Integer = -1
         Dim bits As Integer = -1
         Dim rate As Integer

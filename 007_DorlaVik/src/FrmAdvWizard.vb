@@ -73,7 +73,7 @@ Public Class FrmAdvWizard
     Private Sub LoadDevices(ByVal selectedDeviceName As String)
         Dim names = Me.VideoConference.GetVideoDevices
         Dim DI As DeviceInfo
-        For Each name In names
+        For Each name As String In names
             DI = New DeviceInfo(name)
             lstDevices.Items.Add(DI)
 

@@ -1,5 +1,5 @@
 Imports System.Runtime.InteropServices
-Imports BelveTia
+Imports SoConfigFile
 
 
 Public Class FrmWizard

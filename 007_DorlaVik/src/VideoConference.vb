@@ -108,6 +108,7 @@ Public Class VideoConference
 
     Enum ConfigurationModes
         Standard
+        Wizard = Standard
         Advanced
     End Enum
 
@@ -115,6 +116,8 @@ Public Class VideoConference
     ' ConfigFile Settings
     Private TCP_PORT_NUM As Short
     Private UDP_PORT_NUM As Short
+    Private REMOTE_TCP_PORT_NUM As Short
+    Private REMOTE_UDP_PORT_NUM As Short
     Private _CtrlVideoCapture As CtrlVideoCapture
     Private _CtrlVideoPreview As CtrlVideoPreview
     Private _CtrlViewFrames As CtrlViewFrames
@@ -507,6 +510,23 @@ Public Class VideoConference
         End Get
     End Property
 
+    Public Sub New()
+        _GrabFrameRateLockObject = New Object
+        _NextFrameToPlayLockObject = New Object
+        _NextFrameToSendLockObject = New Object
+        _CodecsLockObject = New Object
+        _UdpSendLockObject = New Object
+        _UdpReceiveLockObject = New Object
+        _FrameQualityHistoryLockObject = New Object
+        _FrameLatencyLockObject = New Object
+        _SentThumbsLockObject = New Object
+        RemoteFrameSessionsLockObject = New Object
+        _SentThumbs = New List(Of String)
+        _VideoPreviewFrameSize = New Size(320, 240)
+        TCP_PORT_NUM = 5556
+        UDP_PORT_NUM = 5557
+    End Sub
+
     Public Overloads Sub Initialize(ByVal ctrlVideoPreview As CtrlVideoPreview, ByVal ctrlVideoCapture As CtrlVideoCapture, ByVal ctrlViewFrames As CtrlViewFrames)
         Culture = System.Threading.Thread.CurrentThread.CurrentUICulture
         _CtrlVideoCapture = ctrlVideoCapture
@@ -528,6 +548,8 @@ Public Class VideoConference
         Me.UploadPath = config.GetString("video/uploadPath", Application.StartupPath & "\Upload")
         Me.TCP_PORT_NUM = config.GetInteger("video/dataTcpPort", Me.TCP_PORT_NUM)
         Me.UDP_PORT_NUM = config.GetInteger("video/videoUdpPort", Me.UDP_PORT_NUM)
+        Me.REMOTE_TCP_PORT_NUM = config.GetInteger("video/remoteDataTcpPort", Me.TCP_PORT_NUM)
+        Me.REMOTE_UDP_PORT_NUM = config.GetInteger("video/remoteVideoUdpPort", Me.UDP_PORT_NUM)
 
         InitializeLeadtools()
         InitializeVideoPlayback()
@@ -983,9 +1005,9 @@ Public Class VideoConference
                 AddEventHandlers(_NetClient)
             End If
             If Not (_NetClient.IsConnected) Then
-                _NetClient.Connect(Me.RemoteAddress, TCP_PORT_NUM)
+                _NetClient.Connect(Me.RemoteAddress, REMOTE_TCP_PORT_NUM)
             End If
-            ConnectUsingUdp(RemoteAddress, UDP_PORT_NUM)
+            ConnectUsingUdp(RemoteAddress, REMOTE_UDP_PORT_NUM)
             _CtrlVideoPreview.SetImageAndStatus(Nothing, String.Empty)
         Catch e As SocketException
             Select Case e.ErrorCode
@@ -1040,13 +1062,13 @@ Public Class VideoConference
             AddEventHandlers(_NetClient)
             _NetClient.AttachAndMonitor(acceptedClient)
             Trace.WriteLine("Connected to remote client", "DorlaVik.VideoConference")
-            Me.ConnectUsingUdp(_NetClient.RemoteIPAddress, UDP_PORT_NUM)
+            Me.ConnectUsingUdp(_NetClient.RemoteIPAddress, REMOTE_UDP_PORT_NUM)
         End If
     End Sub
 
     Private Sub ConnectUsingUdp(ByVal address As String, ByVal port As Short)
         _UdpSend = New UdpClient()
-        _UdpSend.Connect(address, UDP_PORT_NUM)
+        _UdpSend.Connect(address, port)
     End Sub
     Private Sub StartUdpListen()
         Const BufferSize As Integer = 50000
@@ -2144,7 +2166,7 @@ Public Class VideoConference
                         Case "UP"
                             If IsInPatientStillsPath(fileName) AndAlso File.Exists(fileName) Then
                                 Dim targetFile, targetpath As String
-                                targetFile = fileName.Substring(fileName.LastIndexOf("\"c)).Replace("\", "")
+                                targetFile = Path.GetFileName(fileName)
                                 'make sure the upload directory exists
                                 CreateRequiredDirectories()
                                 targetpath = Path.Combine(Me.PatientUploadPath, targetFile)

@@ -258,6 +258,9 @@ namespace SoWavFilter
             cbPreset.DataBindings.Clear();
             cbPreset.DataSource = null;
             cbPreset.Items.Clear();
+            // Under Mono the list's CurrencyManager keeps the position of a deleted entry, which
+            // is then out of range. A new BindingContext gives the list a fresh one.
+            cbPreset.BindingContext = new BindingContext();
             cbPreset.DataSource = filterPresets;
             cbPreset.DisplayMember = "Name";
 

@@ -31,6 +31,8 @@ namespace SOZoomLibConsole
         {
             
             var lArgs = args.ToList();
+            // QuaviRio starts this handler with the verb first: Join key secret link.
+            if (lArgs.Count > 0 && lArgs[0] == "Join") lArgs.RemoveAt(0);
 
             // Exactly three arguments are required: key, secret and link, in that order.
             if (lArgs.Count == 3)

@@ -1,0 +1,75 @@
+using System;
+using System.Diagnostics;
+using System.IO;
+using System.Text;
+using System.Threading;
+using Xunit;
+
+namespace SOZoomLib.Tests
+{
+    public class HandlerTests
+    {
+        // Starts the handler the way QuaviRio's frmConnection does, reads its output until the
+        // expected line shows, then presses Enter (the handler waits for it) and returns all output.
+        private static string RunHandler(string arguments, string until)
+        {
+            ProcessStartInfo info = new ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sozoomlibhandler.exe"), arguments);
+            info.UseShellExecute = false;
+            info.RedirectStandardInput = true;
+            info.RedirectStandardOutput = true;
+            StringBuilder output = new StringBuilder();
+            using (ManualResetEvent seen = new ManualResetEvent(false))
+            using (Process handler = Process.Start(info))
+            {
+                handler.OutputDataReceived += (sender, e) =>
+                {
+                    lock (output) output.AppendLine(e.Data);
+                    if (e.Data != null && e.Data.Contains(until)) seen.Set();
+                };
+                handler.BeginOutputReadLine();
+                seen.WaitOne(60000);
+                handler.StandardInput.WriteLine();
+                Assert.True(handler.WaitForExit(60000));
+                handler.WaitForExit();
+            }
+            return output.ToString();
+        }
+
+        [Fact]
+        public void Join_AuthenticatesThenJoinsTheMeetingOfTheLink()
+        {
+            string output = RunHandler("Join KEY SECRET https://meet.example/j/123456", "SwitchToVideoWall");
+            int auth = output.IndexOf("onAuthenticationReturn AUTHRET_SUCCESS");
+            int join = output.IndexOf("Join meetingNumber=123456");
+            Assert.True(auth >= 0 && join > auth, output);
+        }
+
+        [Fact]
+        public void MissingArgument_PrintsUsageAndJoinsNothing()
+        {
+            string output = RunHandler("Join KEY https://meet.example/j/123456", "SOZoomLibConsole [sdkKey]");
+            Assert.Contains("Missing command line parameters.", output);
+            Assert.DoesNotContain("SDKAuth", output);
+        }
+
+        [Fact]
+        public void Sdk_CreatedByProgId_JoinsTheMeeting()
+        {
+            TextWriter console = Console.Out;
+            StringWriter output = new StringWriter();
+            Console.SetOut(TextWriter.Synchronized(output));
+            try
+            {
+                dynamic sdk = Microsoft.VisualBasic.Interaction.CreateObject("SOZoomLib.SDK", "");
+                Assert.True(sdk.JoinMeeting("KEY", "SECRET", "https://meet.example/j/654321"));
+                for (int i = 0; i < 600 && !output.ToString().Contains("Join meetingNumber=654321"); i++)
+                    Thread.Sleep(100);
+            }
+            finally
+            {
+                Console.SetOut(console);
+            }
+            Assert.Contains("Join meetingNumber=654321", output.ToString());
+        }
+    }
+}
