@@ -214,7 +214,7 @@ Public Class NetManager
                     ifaceStats.Name = netInterface.Name
 
                     ' get both the current statistics and the previous statistics
-                    Dim NewInterfaceStatistics As IPv4InterfaceStatistics = netInterface.GetIPv4Statistics
+                    Dim NewInterfaceStatistics As IPv4InterfaceStatistics = New IPv4StatisticsSample(netInterface.GetIPv4Statistics)
                     Dim OldInterfaceStatistics As IPv4InterfaceStatistics = ifaceStats.Statistics
 
                     ' Do we have a new AND an old statistic sample?

@@ -8,7 +8,12 @@ Public Class HighResTimer
 
     Public Sub New()
         ' check if performance counter is supported and get the frequency
-        Dim result As Boolean = QueryPerformanceFrequency(timerFrequency)
+        Dim result As Boolean = False
+        Try
+            result = QueryPerformanceFrequency(timerFrequency)
+        Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is EntryPointNotFoundException
+            ' Without kernel32 (not Windows) the DateTime default below is used.
+        End Try
         If result AndAlso timerFrequency <> 1000 Then
             isPerfCounterSupported = True
         Else

@@ -70,7 +70,7 @@ Imports System.Security.Principal
     Sub MoveDefaultConfigToProgramData(ByVal installDir As String)
         'move configDoctor.xml file to program data
         Dim programDataPath As String
-        programDataPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), Path.Combine("Northwind Care", "Vital Doctor"))
+        programDataPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), Path.Combine("Second Opinion", "Vital Doctor"))
         If Directory.Exists(programDataPath) = False Then
             Directory.CreateDirectory(programDataPath)
         End If
@@ -85,7 +85,7 @@ Imports System.Security.Principal
 
     Sub MoveLicenseFileToProgramData(ByVal installDir As String)
         'move license file to program data
-        Dim pProgramDataPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), Path.Combine("Northwind Care", "Vital Doctor"))
+        Dim pProgramDataPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), Path.Combine("Northwind Medical", "Vital Doctor"))
         If Directory.Exists(pProgramDataPath) = False Then
             Directory.CreateDirectory(pProgramDataPath)
         End If

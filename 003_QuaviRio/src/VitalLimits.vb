@@ -26,8 +26,8 @@ Public Class VitalLimits
                     items(ln.Name) = New limits(ln.Name, ln.Item("LOW").InnerText, ln.Item("HIGH").InnerText)
                 End If
             Next
-            If xn.Attributes.Item("FLD_ID") IsNot Nothing Then
-                mvar_FLD_ID = xn.Attributes.Item("FLD_ID").Value
+            If xn.Attributes.ItemOf("FLD_ID") IsNot Nothing Then
+                mvar_FLD_ID = xn.Attributes.ItemOf("FLD_ID").Value
             Else
                 mvar_FLD_ID = String.Empty
             End If

@@ -60,7 +60,7 @@ Public Class frmLimits
         Next
         Dim fld_guid As String
         fld_guid = ""
-        If xn.Attributes.Item("FLD_ID") Is Nothing Then
+        If xn.Attributes.ItemOf("FLD_ID") Is Nothing Then
             ' With no FLD_ID and no selected patient, an empty folder id is still sent.
             If frm_Conlist.lvPatients.SelectedItems.Count > 0 Then
                 Dim lwi As ListViewItem = frm_Conlist.lvPatients.SelectedItems.Item(0)
@@ -69,7 +69,7 @@ Public Class frmLimits
             End If
 
         Else
-            fld_guid = xn.Attributes.Item("FLD_ID").Value
+            fld_guid = xn.Attributes.ItemOf("FLD_ID").Value
         End If
         ' Encoding.ASCII replaces any non-ASCII character with '?'.
         Net_Client.SendCommand("LIMITSSET", fld_guid, System.Text.Encoding.ASCII.GetBytes(xd.OuterXml))

@@ -872,8 +872,12 @@ Public Class frmVitalD
                 ' 1 pins it to the first processor. EndThreadAffinity after the loop pairs with
                 ' this call.
                 Thread.BeginThreadAffinity()
-                Dim t As ProcessThread = CurrentThread()
-                t.ProcessorAffinity = New IntPtr(1)
+                Try
+                    Dim t As ProcessThread = CurrentThread()
+                    t.ProcessorAffinity = New IntPtr(1)
+                Catch ex As Exception
+                    ' Without kernel32's thread id (not Windows) the thread runs unpinned.
+                End Try
 
                 Dim HRT As New HighResTimer
 

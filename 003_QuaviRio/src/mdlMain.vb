@@ -775,7 +775,7 @@ Module mdlMain
 
         Else
 
-            My.Forms.frmConnection.DisconnectPatientWindows()
+            frm_Conlist.DisconnectPatientWindows()
             Net_Client.Dispose()
             Net_Client = Nothing
 
@@ -792,7 +792,7 @@ Module mdlMain
             Net_Client.SendCommand("LOGIN", "<LG>" & mvar_Lgn & "</LG><PW>" & mvar_Pwd & "</PW><LOGINTYPE>" & LoginType & "</LOGINTYPE><WEBADDRESS>" & WEB_ADDRESS & "</WEBADDRESS>")
         End If
 
-        My.Forms.frmMDI.UpdateButtons()
+        frMdi.UpdateButtons()
 
     End Sub
 

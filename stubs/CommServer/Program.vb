@@ -27,7 +27,8 @@ Module Program
         Dim port As Integer = 5555
         Dim dataFile As String = Nothing
         For Each a As String In args
-            If Not Integer.TryParse(a, port) Then dataFile = a
+            Dim number As Integer
+            If Integer.TryParse(a, number) Then port = number Else dataFile = a
         Next
         If dataFile Is Nothing Then
             Console.Error.WriteLine("usage: mono CommServer.exe <data.xml> [port]   (port 5555 by default, 0 = any free port)")

@@ -25,7 +25,8 @@ Module Program
         Dim port As Integer = 8080
         Dim dataFile As String = Nothing
         For Each a As String In args
-            If Not Integer.TryParse(a, port) Then dataFile = a
+            Dim number As Integer
+            If Integer.TryParse(a, number) Then port = number Else dataFile = a
         Next
         If dataFile Is Nothing Then
             Console.Error.WriteLine("usage: mono WebService.exe <data.xml> [port]   (port 8080 by default, 0 = any free port)")

@@ -24,14 +24,23 @@ Public NotInheritable Class StandIn
         info.RedirectStandardInput = True
         info.RedirectStandardOutput = True
         _Process = Process.Start(info)
-        Dim first As String = _Process.StandardOutput.ReadLine()
-        Port = CInt(Regex.Match(first, "localhost:(\d+)").Groups(1).Value)
-        AddHandler _Process.OutputDataReceived, Sub(sender, e)
-                                                    SyncLock _Output
-                                                        If e.Data IsNot Nothing Then _Output.Add(e.Data)
-                                                    End SyncLock
-                                                End Sub
-        _Process.BeginOutputReadLine()
+        Dim reader As New Threading.Thread(Sub()
+                                               Do
+                                                   Dim line As String = _Process.StandardOutput.ReadLine()
+                                                   If line Is Nothing Then Exit Do
+                                                   SyncLock _Output
+                                                       _Output.Add(line)
+                                                   End SyncLock
+                                               Loop
+                                           End Sub)
+        reader.IsBackground = True
+        reader.Start()
+        ' The first line tells the port: "... listening on localhost:<port> ..." or http://localhost:<port>/...
+        If Not Printed("") Then
+            Dispose()
+            Throw New InvalidOperationException(name & " did not start")
+        End If
+        Port = CInt(Regex.Match(Output()(0), "localhost:(\d+)").Groups(1).Value)
     End Sub
 
     ''' <summary>A line on the stand-in's standard input (the comm server plays the station).</summary>
@@ -42,22 +51,14 @@ Public NotInheritable Class StandIn
 
     ''' <summary>Waits up to 20 s for a line of the stand-in's output that starts with text.</summary>
     Public Function Printed(ByVal text As String) As Boolean
-        Return WaitFor(Function()
-                           SyncLock _Output
-                               Return _Output.Any(Function(l) l.StartsWith(text))
-                           End SyncLock
-                       End Function)
+        Return ProgramFixture.WaitFor(Function() Output().Any(Function(l) l.StartsWith(text)))
     End Function
 
-    ''' <summary>Waits up to 20 s for condition, pumping window messages meanwhile.</summary>
-    Public Shared Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
-        Dim timer As Stopwatch = Stopwatch.StartNew()
-        Do
-            If condition() Then Return True
-            Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop While timer.ElapsedMilliseconds < 20000
-        Return condition()
+    ''' <summary>The stand-in's output so far.</summary>
+    Public Function Output() As String()
+        SyncLock _Output
+            Return _Output.ToArray()
+        End SyncLock
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

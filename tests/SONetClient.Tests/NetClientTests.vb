@@ -109,6 +109,24 @@ Public Class NetClientTests
     End Sub
 
     <Fact>
+    Public Sub MonitoringMeasuresTheTrafficOfTheClients()
+        Dim manager As NetManager = NetManager.Instance
+        manager.StartMonitoring()
+        Try
+            Using a As New NetClient(), b As New NetClient()
+                Dim pa As New Probe(a)
+                ConnectPair(a, b)
+                b.SendCommand("ECGSTREAM", "", New Byte(4 * 1024 * 1024 - 1) {})
+                pa.NextCommand()
+            End Using
+            Thread.Sleep(2500)
+            Assert.Contains(manager.Statistics.Interfaces.Values, Function(i) i.PeakSendBytesPerSecond >= 1000000)
+        Finally
+            manager.StopMonitoring()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RefusedConnectThrowsSocketException()
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()

@@ -17,6 +17,8 @@ Public Class ConferenceTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim full As String = Path.Combine(CommonFolder, "Vital Tests", Folder)
         If Directory.Exists(full) Then Directory.Delete(full, True)
+        Dim parent As String = Path.GetDirectoryName(full)
+        If Directory.Exists(parent) AndAlso Not Directory.EnumerateFileSystemEntries(parent).Any() Then Directory.Delete(parent)
     End Sub
 
     ' A wave-in device listing three inputs, so that the chosen index tells which one was matched.

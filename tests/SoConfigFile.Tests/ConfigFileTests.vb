@@ -14,6 +14,8 @@ Public Class ConfigFileTests
     Private Shared Sub RemoveFolder(folder As String)
         Dim full As String = Path.Combine(CommonFolder, "Vital Tests", folder)
         If Directory.Exists(full) Then Directory.Delete(full, True)
+        Dim parent As String = Path.GetDirectoryName(full)
+        If Directory.Exists(parent) AndAlso Not Directory.EnumerateFileSystemEntries(parent).Any() Then Directory.Delete(parent)
     End Sub
 
     <Fact>
