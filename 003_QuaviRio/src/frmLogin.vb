@@ -12,6 +12,8 @@ Public Class frmLogin
         txtNETUsername.Text = enterpriseDOCTOR_ID
 
         chkRememberMe.Checked = rememberMe
+        ' The designer puts the message label behind the Enterprise group box; a message is brought in front of it.
+        If lblMsg.Text <> "" Then lblMsg.BringToFront()
 
         ' Unrecognised values leave both radio buttons unchecked. Stored passwords are filled in
         ' only when remember me is set.
