@@ -20,7 +20,6 @@ Public Class SoSteth
     Private _Type As String
     Private _PortName As String
     Private _Speed As Integer
-    Private _Channel As BluetoothStethChannelInfo
     Private _NetClient As NetClient
 
     Private ReadOnly _Lock As New Object
@@ -60,7 +59,6 @@ Public Class SoSteth
     Public Sub OpenSerialPort(ByVal client As NetClient, ByVal channel As BluetoothStethChannelInfo)
         If IsOpen Then Exit Sub
         _NetClient = client
-        _Channel = channel
         If _Type <> StethoscopeType.COM.ToString() Then
             Trace.WriteLine("A " & _Type & " stethoscope is not opened; only a COM stethoscope carries sound here.", "SoSteth")
             Exit Sub

@@ -159,7 +159,7 @@ Public Class CtrlViewFrames
         Dim choices As New System.Text.StringBuilder
         SyncLock _VideoConference.RemoteFrameSessionsLockObject
             If Not _VideoConference.RemoteFrameSessions Is Nothing Then
-                For Each session In New List(Of RemoteFrameSession)(_VideoConference.RemoteFrameSessions.Values)
+                For Each session In _VideoConference.RemoteFrameSessions.Values
                     For Each frame In New List(Of RemoteFrame)(session.Values)
                         ' The remote sends its remaining thumbnails again after applying.
                         frame.IsPreviewRequested = False

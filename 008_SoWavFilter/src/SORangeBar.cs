@@ -158,8 +158,8 @@ namespace SORangeBar
                 int x = XFromValue(value);
                 g.DrawLine(SystemPens.ControlText, x, TickTop, x, TickTop + heightOfTick);
                 string text = ((int)Math.Round(value)).ToString();
-                int textWidth = TextRenderer.MeasureText(text, Font).Width;
-                int textX = Math.Max(0, Math.Min(Width - textWidth, x - textWidth / 2));
+                int textWidth;
+                int textX = LabelX(text, x, out textWidth);
                 if (textX > lastLabelEnd + 4)
                 {
                     TextRenderer.DrawText(g, text, Font, new Point(textX, TickTop + heightOfTick + 1), ForeColor);
@@ -186,10 +186,16 @@ namespace SORangeBar
             if (alwaysShowMarkValue || active)
             {
                 string text = value.ToString();
-                int textWidth = TextRenderer.MeasureText(text, Font).Width;
-                int textX = Math.Max(0, Math.Min(Width - textWidth, x - textWidth / 2));
-                TextRenderer.DrawText(g, text, Font, new Point(textX, 0), ForeColor);
+                int textWidth;
+                TextRenderer.DrawText(g, text, Font, new Point(LabelX(text, x, out textWidth), 0), ForeColor);
             }
+        }
+
+        // Left edge of text centred on x, kept inside the control.
+        private int LabelX(string text, int x, out int textWidth)
+        {
+            textWidth = TextRenderer.MeasureText(text, Font).Width;
+            return Math.Max(0, Math.Min(Width - textWidth, x - textWidth / 2));
         }
     }
 }

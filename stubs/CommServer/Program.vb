@@ -220,8 +220,6 @@ Module Program
         For Each doctor As NetClient In doctors
             If name = "PING" Then
                 SendPing(doctor, parameters)
-            ElseIf data Is Nothing Then
-                doctor.SendCommand(name, parameters)
             Else
                 doctor.SendCommand(name, parameters, data)
             End If
