@@ -523,6 +523,7 @@ Public Class VideoConference
         RemoteFrameSessionsLockObject = New Object
         _SentThumbs = New List(Of String)
         _VideoPreviewFrameSize = New Size(320, 240)
+        _SizeMode = SizeMode.LargeStill
         TCP_PORT_NUM = 5556
         UDP_PORT_NUM = 5557
     End Sub

@@ -1,6 +1,7 @@
 ''' <summary>
-''' The settings of one program, kept as nested XML elements in one file and addressed by
-''' slash paths such as "connection/hostAddress". One shared instance per process.
+''' The settings of one program, kept as nested XML elements in one file. Reads take XPath
+''' paths from the root element, such as "connection/hostAddress" or
+''' "video/deviceConfig[@name=""Synthetic Camera""]/captureWidth". One shared instance per process.
 ''' </summary>
 Public Class ConfigFile
 
@@ -49,12 +50,7 @@ Public Class ConfigFile
 
     Public Function GetNode(ByVal path As String) As XmlNode
         SyncLock Me
-            Dim node As XmlNode = _document.DocumentElement
-            For Each name As String In path.Split("/"c)
-                node = node.Item(name)
-                If node Is Nothing Then Return Nothing
-            Next
-            Return node
+            Return _document.DocumentElement.SelectSingleNode(path)
         End SyncLock
     End Function
 

@@ -153,10 +153,11 @@ Public Class VideoConferenceTests
         doctor.SendCommandSetQualityAdjustment(2)
         Assert.True(WaitFor(Function() quality = 65))
 
-        doctor.SendCommandSizeMode(VideoConference.SizeMode.LargeStill)
-        Assert.True(WaitFor(Function() station.CaptureSizeMode = VideoConference.SizeMode.LargeStill))
+        ' The station starts in Large Still, so the first Fast Video press takes effect.
         doctor.SendCommandSizeMode(VideoConference.SizeMode.FastVideo)
         Assert.True(WaitFor(Function() captureSize = New Size(320, 240)))
+        doctor.SendCommandSizeMode(VideoConference.SizeMode.LargeStill)
+        Assert.True(WaitFor(Function() station.CaptureSizeMode = VideoConference.SizeMode.LargeStill))
 
         doctor.SendCommandSlowDown()
         Assert.True(WaitFor(Function() bytesPerSecond <= 60000 * 0.75 + 1200))

@@ -33,6 +33,18 @@ Public Class ConfigFileTests
             Assert.Equal(42, config.GetInteger("mainWindowPos/x", 0))
             Assert.True(config.GetBoolean("login/remember", False))
             Assert.Equal("localhost", config.GetNode("connection").Item("hostAddress").InnerText)
+
+            ' A device's entry is picked by its name attribute, as the video wizard saves it.
+            config.SetString("video/device", "Cam B")
+            For Each name In {"Cam A", "Cam B"}
+                Dim device As Xml.XmlElement = config.GetNode("video").AppendChild(config.GetNode("video").OwnerDocument.CreateElement("deviceConfig"))
+                device.SetAttribute("name", name)
+                device.AppendChild(device.OwnerDocument.CreateElement("captureWidth")).InnerText = If(name = "Cam A", "640", "320")
+            Next
+            config.Save(Nothing)
+            config = LoadFresh(folder)
+            Assert.Equal(320, config.GetInteger("video/deviceConfig[@name=""Cam B""]/captureWidth", -1))
+            Assert.Equal(-1, config.GetInteger("video/deviceConfig[@name=""Cam C""]/captureWidth", -1))
         Finally
             RemoveFolder(folder)
         End Try
