@@ -240,7 +240,12 @@ Module mdlMain
             End If
         End If
 
-        Process.Start(targetAddress)
+        ' Mono 6 no longer hands an address to the desktop's opener, so on Unix xdg-open gets it.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & targetAddress & """")
+        Else
+            Process.Start(targetAddress)
+        End If
     End Sub
 
     Public Sub OpenManager()
@@ -697,7 +702,6 @@ Module mdlMain
                 End If
             ElseIf LoginType = "Professional" Then
                 currentUserSitesList.Add(SiteName & "_" & SiteID)
-                Return True
             End If
         End If
         Dim check As String = con.UserSiteName & "_" & con.UserSiteId

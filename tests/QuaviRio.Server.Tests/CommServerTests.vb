@@ -44,11 +44,12 @@ Public Class CommServerTests
 
     <Fact>
     Public Sub Login_ListsTheStationsOfTheDoctorsSite()
-        Connect("drgreen", "heart42")
+        ' drblue's site's station comes last, so the first station listed is checked too.
+        Connect("drblue", "lungs7")
 
-        Assert.True(WaitFor(Function() _Program.PatientRows().Length = 2))
-        Assert.Equal({"st-1 Alice", "st-2 Bruno"}, _Program.PatientRows())
-        Assert.Equal("101", Reach(Nothing, "SiteID"))
+        Assert.True(WaitFor(Function() _Program.PatientRows().Length > 0))
+        Assert.Equal({"st-3 Chen"}, _Program.PatientRows())
+        Assert.Equal("202", Reach(Nothing, "SiteID"))
     End Sub
 
     <Fact>

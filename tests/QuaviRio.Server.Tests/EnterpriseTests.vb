@@ -50,6 +50,21 @@ Public Class EnterpriseTests
     End Sub
 
     <Fact>
+    Public Sub ManagerButton_OpensTheWebPortalAtTheSelectedPatient()
+        ' xdg-open hands the address to the command BROWSER names, here one that fetches it.
+        Environment.SetEnvironmentVariable("BROWSER", "curl -s -o /dev/null")
+        Connect("", "lungs7")
+        Assert.True(WaitFor(Function() _Program.PatientRows().Length > 0))
+
+        _Program.OnUi(Sub()
+                          CType(Reach(Reach(Nothing, "frm_Conlist"), "lvPatients"), ListView).Items("st-3").Selected = True
+                          CType(Reach(Reach(Nothing, "frMdi"), "TSBManager"), ToolStripButton).PerformClick()
+                      End Sub)
+        Assert.True(_Web.Printed("GET /reviewex2.aspx?token="))
+        Assert.Contains(_Web.Output(), Function(line) line.StartsWith("GET /reviewex2.aspx") AndAlso line.EndsWith("&idType=Patient&id=f-3 -> drblue"))
+    End Sub
+
+    <Fact>
     Public Sub EnterpriseLogin_WithAWrongPassword_IsRefused()
         Connect("localhost", "wrong")
 
