@@ -102,7 +102,7 @@ Public Class frmSetup
             If ps.Count > 0 Then
                 cbBluetooth.SelectedIndex = 0
                 For I As Integer = 0 To cbBluetooth.Items.Count - 1 Step 1
-                    If (cbBluetooth.Items.Item(I).Equals(port)) Then
+                    If (CType(cbBluetooth.Items.Item(I), Stethoscope).SerialNumber = port) Then
                         cbBluetooth.SelectedIndex = I
                         Exit For
                     End If
@@ -209,6 +209,7 @@ Public Class frmSetup
             ConfigFile.Save()
         Catch ex As System.Exception
             MsgBox(ex.ToString)
+            Exit Sub
         End Try
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK

@@ -56,12 +56,12 @@ Imports System.Security.Principal
 
             MoveLicenseFileToProgramData(installDir)
             MoveDefaultConfigToProgramData(installDir)
-            SetPermissions()
+            SetPermissions(installDir)
         End If
     End Sub
 
-    Sub SetPermissions()
-        Dim assembly = Reflection.Assembly.LoadFile(Path.Combine("C:\Program Files (x86)\Northwind Care\Vital Doctor", "SOPSetPermissions.dll"))
+    Sub SetPermissions(ByVal installDir As String)
+        Dim assembly = Reflection.Assembly.LoadFile(Path.Combine(installDir, "SOPSetPermissions.dll"))
         Dim type = assembly.GetType("SOPSetPermissions.FolderPermissionSetter")
         Dim method As MethodInfo = type.GetMethod("SetPermissions")
         method.Invoke(Nothing, Nothing)
@@ -106,7 +106,7 @@ Imports System.Security.Principal
         'set file permissions 
         Dim oFileSecurity As New FileSecurity
         Dim oFileSystemAccessRule = _
-           New FileSystemAccessRule((New NTAccount((""), "Everyone")), _
+           New FileSystemAccessRule(New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing), _
            FileSystemRights.FullControl, AccessControlType.Allow)
         oFileSecurity.AddAccessRule(CType(oFileSystemAccessRule, FileSystemAccessRule))
         oFileSecurity.SetAccessRuleProtection(True, False)

@@ -9,5 +9,6 @@ Public Class eLimit
         fl = New frmLimits(Limits)
 
         fl.ShowDialog(mdlMain.frm_Conlist)
+        fl.Dispose()
     End Sub
 End Class

@@ -416,10 +416,12 @@ Public Class frmConnection
 
     Public Sub RemoveFolderWindow(ByVal sender As Object, ByVal e As EventArgs)
         Me.FolderContainer.Remove(sender)
-        ' Clears only frVid and frVitalD. frAud is cleared by miAudConf_Click when that method
-        ' closes it.
         If Object.ReferenceEquals(frVid, sender) = True Then
             frVid = Nothing
+        End If
+        If Object.ReferenceEquals(frAud, sender) = True Then
+            frAud = Nothing
+            TSBAudio.Image = My.Resources.HealthResorce.audio_normal
         End If
         If Object.ReferenceEquals(frVitalD, sender) = True Then
             frVitalD = Nothing

@@ -36,7 +36,9 @@ Public Class frmVitalD
     Public Declare Function GetCurrentProcessorNumber Lib "kernel32.dll" () As Integer
 
     Public Sub AddMessage(ByVal Name As String, Optional ByVal Value As String = "")
-        Messages.Add(New ListValue(Name, Value))
+        SyncLock Messages
+            Messages.Add(New ListValue(Name, Value))
+        End SyncLock
     End Sub
 
     ''' <summary>
@@ -82,6 +84,7 @@ Public Class frmVitalD
         SyncLock GraphQLock
             GraphQ.Clear()
         End SyncLock
+        If _device IsNot Nothing Then _device.Dispose()
     End Sub
 
     Private Sub frmVitalD_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -99,7 +102,7 @@ Public Class frmVitalD
             CheckForIllegalCrossThreadCalls = False
             mvar_VitalLimits = mdlMain.Vital_Limits
 
-            VitalTick = New System.Windows.Forms.Timer
+            VitalTick = New System.Windows.Forms.Timer(components)
 
             ConfigFile = ConfigFile.Instance()
             Left = ConfigFile.GetInteger("vitalPos/x", Left)
@@ -197,11 +200,15 @@ Public Class frmVitalD
         Dim rk As RegistryKey
         Dim ConfigFile As SoConfigFile.ConfigFile
 
-        rk = Registry.LocalMachine.OpenSubKey("Software\Northwind\VitalServer", True)
-        If rk IsNot Nothing Then
-            rk.SetValue("FullView", Me.Left & "," & Me.Top)
-            rk.Close()
-        End If
+        ' Without write access to the machine-wide key the position goes to the config file only.
+        Try
+            rk = Registry.LocalMachine.OpenSubKey("Software\Northwind\VitalServer", True)
+            If rk IsNot Nothing Then
+                rk.SetValue("FullView", Me.Left & "," & Me.Top)
+                rk.Close()
+            End If
+        Catch ex As Exception When TypeOf ex Is Security.SecurityException OrElse TypeOf ex Is UnauthorizedAccessException
+        End Try
 
         ConfigFile = ConfigFile.Instance()
         ConfigFile.SetInteger("vitalPos/x", Me.Left)
@@ -296,10 +303,12 @@ Public Class frmVitalD
         Dim StatusParts() As String
         Dim nibp As Object
 
-        If Messages.Count > 0 Then
-            lv = Messages.Item(0)
-            Messages.RemoveAt(0)
-        End If
+        SyncLock Messages
+            If Messages.Count > 0 Then
+                lv = Messages.Item(0)
+                Messages.RemoveAt(0)
+            End If
+        End SyncLock
         If lv Is Nothing Then Exit Sub
         Select Case lv.Text
             Case "STOPSAVING"
@@ -310,6 +319,7 @@ Public Class frmVitalD
             Case "ECGFREEZE"
                 chkTransmitting.Checked = False
                 _ShowingStill = True
+                Dim previousImage As Image = _FreezeImage
                 _FreezeImage = New Bitmap(_GraphWidth, _GraphHeight)
                 ' DrawGrid draws into its own new bitmap and sets it as pbGraph.BackgroundImage;
                 ' _FreezeImage is shown over it as pbGraph.Image.
@@ -318,6 +328,7 @@ Public Class frmVitalD
                 Call DrawGraph(_FreezeImage, _FreezeLeadValues)
 
                 pbGraph.Image = _FreezeImage
+                If previousImage IsNot Nothing Then previousImage.Dispose()
 
                 UpdateButtons()
 
@@ -683,7 +694,9 @@ Public Class frmVitalD
         If chkTransmitting.Checked Then chkTransmitting.Checked = False
         ' Pending messages for the previous folder are dropped so they are not shown against the
         ' new one.
-        Messages.Clear()
+        SyncLock Messages
+            Messages.Clear()
+        End SyncLock
 
         If VitalControls.ContainsKey("NIBP") Then
             ctrl = VitalControls.Item("NIBP")
@@ -815,6 +828,8 @@ Public Class frmVitalD
 
         grGraph.DrawString("Speed 25 mm/sec", ft, br, 50, Img.Height - 50)
         pn.Dispose()
+        br.Dispose()
+        ft.Dispose()
         grGraph.Dispose()
 
     End Sub
@@ -936,8 +951,8 @@ Public Class frmVitalD
                             If _FreezeLeadValueCount <= _GraphWidth Then
                                 _FreezeLeadValueCount += 1
                                 ' The upper bound is _GraphWidth + 1, enough for DrawGraph, which
-                                ' reads indices 0 through the image width.
-                                If _FreezeLeadValues Is Nothing Then ReDim _FreezeLeadValues((_GraphWidth + 1))
+                                ' reads indices 0 through the image width; it grows with the graph.
+                                If _FreezeLeadValues Is Nothing OrElse _FreezeLeadValues.Length < _GraphWidth + 2 Then ReDim Preserve _FreezeLeadValues((_GraphWidth + 1))
                                 _FreezeLeadValues(xpt) = CurrentValue
                             Else
                                 _FreezeLeadValueCount = 0

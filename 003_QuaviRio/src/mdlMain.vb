@@ -384,6 +384,7 @@ Module mdlMain
             End If
             Dim drec As New Rectangle((100 - fwd) / 2, (100 - fht) / 2, fwd, fht)
             gnew.DrawImage(Pic, drec)
+            gnew.Dispose()
             CreateIcon = NewPic
         Catch ex As Exception
             CreateIcon = Nothing
@@ -410,6 +411,8 @@ Module mdlMain
             End If
             Dim drec As New Rectangle((100 - fwd) / 2, (100 - fht) / 2, fwd, fht)
             gnew.DrawImage(Pic, drec)
+            gnew.Dispose()
+            Pic.Dispose()
             CreateIcon = NewPic
         Catch ex As Exception
             CreateIcon = Nothing
@@ -452,9 +455,9 @@ Module mdlMain
 
                     Dim x As String
                     x = "<P><LOGINTYPE>" & LoginType & "</LOGINTYPE>" & _
-                        "<ENTERPRISEUSER>" & enterpriseDOCTOR_ID & "</ENTERPRISEUSER>" & _
-                        "<ENTERPRISEPASS>" & enterprisepassword & "</ENTERPRISEPASS>" & _
-                        "<WEBADDRESS>" & WEB_ADDRESS & "</WEBADDRESS></P>"
+                        "<ENTERPRISEUSER>" & System.Security.SecurityElement.Escape(enterpriseDOCTOR_ID) & "</ENTERPRISEUSER>" & _
+                        "<ENTERPRISEPASS>" & System.Security.SecurityElement.Escape(enterprisepassword) & "</ENTERPRISEPASS>" & _
+                        "<WEBADDRESS>" & System.Security.SecurityElement.Escape(WEB_ADDRESS) & "</WEBADDRESS></P>"
                     Net_Client.SendCommand("DOCTOR", x)
 
                 Case "VITALDATA"
@@ -774,8 +777,8 @@ Module mdlMain
                 ElseIf LoginType = "Professional" Then
                     Login(LG.txtPROUsername.Text, LG.txtPROPassword.Text)
                 End If
-                LG.Dispose()
             End If
+            LG.Dispose()
 
         Else
 
@@ -793,7 +796,7 @@ Module mdlMain
         If Net_Client.IsConnected Then
             g_User = mvar_Lgn
             g_Password = mvar_Pwd
-            Net_Client.SendCommand("LOGIN", "<LG>" & mvar_Lgn & "</LG><PW>" & mvar_Pwd & "</PW><LOGINTYPE>" & LoginType & "</LOGINTYPE><WEBADDRESS>" & WEB_ADDRESS & "</WEBADDRESS>")
+            Net_Client.SendCommand("LOGIN", "<LG>" & System.Security.SecurityElement.Escape(mvar_Lgn) & "</LG><PW>" & System.Security.SecurityElement.Escape(mvar_Pwd) & "</PW><LOGINTYPE>" & LoginType & "</LOGINTYPE><WEBADDRESS>" & System.Security.SecurityElement.Escape(WEB_ADDRESS) & "</WEBADDRESS>")
         End If
 
         frMdi.UpdateButtons()

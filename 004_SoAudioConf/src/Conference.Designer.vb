@@ -8,7 +8,8 @@ Partial Class Conference
         Try
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
-
+            End If
+            If disposing Then
                 Shutdown()
             End If
         Finally

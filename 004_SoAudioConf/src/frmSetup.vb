@@ -27,9 +27,11 @@ Public Class frmSetup
             conf.Save(Nothing)
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
+            Exit Sub
         End Try
 
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
@@ -107,8 +109,8 @@ Public Class frmSetup
             Exit Sub
         End If
 
-        ' For example, 8000 samples at 16 bits gives 128000.
-        rate = samples * bits
+        ' For example, 8000 samples at 16 bits gives 128000 bits, shown as 128 kb/sec.
+        rate = samples * bits \ 1000
         lblDataRate.Text = rate.ToString & " kb/sec"
     End Sub
 

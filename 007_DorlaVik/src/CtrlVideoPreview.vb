@@ -22,7 +22,9 @@ Public Class CtrlVideoPreview
             Me.BeginInvoke(d, image, status)
         Else
             If Not image Is Nothing Then
+                Dim shownImage As System.Drawing.Image = picVideo.Image
                 picVideo.Image = image
+                If Not shownImage Is Nothing Then shownImage.Dispose()
             End If
             If Not status Is Nothing Then
                 lblVideoStatus.Text = status

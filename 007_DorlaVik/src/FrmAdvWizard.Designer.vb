@@ -131,6 +131,7 @@ Partial Class FrmAdvWizard
         'lstFrameSizes
         '
         Me.lstFrameSizes.DisplayMember = "Name"
+        Me.lstFrameSizes.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.lstFrameSizes.FormattingEnabled = True
         Me.lstFrameSizes.Location = New System.Drawing.Point(162, 126)
         Me.lstFrameSizes.Name = "lstFrameSizes"

@@ -214,7 +214,7 @@ Public Class FrmAdvWizard
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         btnApply_Click(sender, e)
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

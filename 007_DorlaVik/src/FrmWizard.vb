@@ -15,7 +15,7 @@ Public Class FrmWizard
             MsgBox(ex.ToString)
         End Try
 
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.DialogResult = Windows.Forms.DialogResult.OK
 
     End Sub
 

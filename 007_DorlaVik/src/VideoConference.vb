@@ -797,7 +797,7 @@ Public Class VideoConference
                     _Codecs.Save(ltRaster, memStream, RasterImageFormat.Jpeg, 24)
                 End SyncLock
                 memStream.Seek(0, SeekOrigin.Begin)
-                ReDim bytes(CInt(memStream.Length))
+                ReDim bytes(CInt(memStream.Length) - 1)
                 memStream.Read(bytes, 0, bytes.Length)
                 memStream = New MemoryStream
                 scaleFactor = ltRaster.Width / ltRaster.Height
@@ -820,7 +820,7 @@ Public Class VideoConference
                 ltRaster_small.Dispose()
                 memStream.Seek(0, SeekOrigin.Begin)
                 Dim bytesLarge() As Byte
-                ReDim bytesLarge(CInt(memStream.Length))
+                ReDim bytesLarge(CInt(memStream.Length) - 1)
                 memStream.Read(bytesLarge, 0, bytesLarge.Length)
                 SaveSOSFile(FldId, bytes, bytesLarge)
                 If _NumFramesToCapture = 0 Then Me.SendCommandCapturedFrames()
@@ -849,7 +849,7 @@ Public Class VideoConference
             End SyncLock
             memStream.Seek(0, SeekOrigin.Begin)
             Dim bytesDst() As Byte
-            ReDim bytesDst(CInt(memStream.Length))
+            ReDim bytesDst(CInt(memStream.Length) - 1)
             memStream.Read(bytesDst, 0, bytesDst.Length)
             frameSizeBytes = memStream.Length
             If (_TransmitVideo) Then
@@ -959,6 +959,7 @@ Public Class VideoConference
     Private Sub AddNextFrameToPlay(ByVal ltRaster As RasterImage)
         If Not (ltRaster Is Nothing) Then
             SyncLock _NextFrameToPlayLockObject
+                If Not _NextFrameToPlay Is Nothing Then _NextFrameToPlay.Dispose()
                 _NextFrameToPlay = ltRaster.ConvertToGdiPlusImage
             End SyncLock
             _NextFrameToPlayWaitHandle.Set()
@@ -972,6 +973,7 @@ Public Class VideoConference
                 ltRaster = _Codecs.Load(memStream)
             End SyncLock
             AddNextFrameToPlay(ltRaster)
+            ltRaster.Dispose()
         Catch ex As Exception
             Trace.WriteLine(ex.ToString, "DorlaVik.VideoConference")
         End Try
@@ -1059,6 +1061,7 @@ Public Class VideoConference
 
             acceptedClient = New SONetClient.TCPClientEX()
             acceptedClient.Client = listener.EndAcceptSocket(result)
+            If Not _NetClient Is Nothing Then _NetClient.Dispose()
             _NetClient = New NetClient()
             AddEventHandlers(_NetClient)
             _NetClient.AttachAndMonitor(acceptedClient)
@@ -1068,6 +1071,8 @@ Public Class VideoConference
     End Sub
 
     Private Sub ConnectUsingUdp(ByVal address As String, ByVal port As Short)
+        StartUdpListen()
+        If Not _UdpSend Is Nothing Then _UdpSend.Close()
         _UdpSend = New UdpClient()
         _UdpSend.Connect(address, port)
     End Sub
@@ -1158,8 +1163,8 @@ Public Class VideoConference
         'Process header bytes
         SyncLock _UdpReceiveLockObject
             If _LastReceivedSequenceNumber Then
-                If sequence < _LastReceivedSequenceNumber Then Exit Sub 'discard old frame
-                If (sequence > _LastReceivedSequenceNumber) And (Not _LastReceivedPacketNumberData Is Nothing) Then
+                If sequence < _LastReceivedSequenceNumber AndAlso _LastReceivedSequenceNumber - sequence < 32768 Then Exit Sub 'discard old frame; a far lower number is a wrap
+                If (sequence <> _LastReceivedSequenceNumber) And (Not _LastReceivedPacketNumberData Is Nothing) Then
                     'lost packet
                     _LastReceivedPacketNumberData = Nothing
                     sendAck = True
@@ -1309,7 +1314,7 @@ Public Class VideoConference
                 If Not (bytes Is Nothing) AndAlso Not (_UdpSend Is Nothing) Then
                     Dim startFrameToSendMs As Long = CaptureStopwatch.ElapsedMilliseconds
 
-                    _LastSendSequenceNumber += 1
+                    _LastSendSequenceNumber = (_LastSendSequenceNumber + 1) Mod 65536
                     If _LastSendSequenceNumber = 0 Then _LastSendSequenceNumber = 1
                     If bytes.Length > UDPPacketSize Then
                         Dim packetCount As UInt16
@@ -1414,6 +1419,7 @@ Public Class VideoConference
         delayMs = Min(Max(targetTotalMs - elapsedMs, 1), 10000)
         pauseWaitHandle = New AutoResetEvent(False)
         pauseWaitHandle.WaitOne(delayMs)
+        pauseWaitHandle.Dispose()
     End Sub
 
     Private Sub SendVideoFramePacket(ByVal b As Byte(), ByVal packetNumber As UInt16, ByVal packetCount As UInt16, _
@@ -1953,8 +1959,11 @@ Public Class VideoConference
                 "<THUMB>" & Convert.ToBase64String(thumbnailData) & "</THUMB>" & _
                 "</PDOC>"
         sosbytecontent = Encoding.Default.GetBytes(soscontent)
-        stream.Write(sosbytecontent, 0, sosbytecontent.Length)
-        stream.Close()
+        Try
+            stream.Write(sosbytecontent, 0, sosbytecontent.Length)
+        Finally
+            stream.Close()
+        End Try
 
         Dim args As New FrameSavedEventArgs()
         args.PathName = filePathName
@@ -2078,10 +2087,11 @@ Public Class VideoConference
                     resizeCommand.DestinationImage = New RasterImage(RasterMemoryFlags.Conventional, _VideoPreviewFrameSize.Width, _VideoPreviewFrameSize.Height, ltRaster.BitsPerPixel, ltRaster.Order, ltRaster.ViewPerspective, ltRaster.GetPalette, IntPtr.Zero, 0)
                 End If
                 resizeCommand.Run(ltRaster)
+                ltRaster.Dispose()
                 ltRaster = resizeCommand.DestinationImage
                 _Codecs.Save(ltRaster, memStreamSmall, CType(98, RasterImageFormat), 24)
                 memStreamSmall.Seek(0, SeekOrigin.Begin)
-                ReDim bytes(CInt(memStreamSmall.Length))
+                ReDim bytes(CInt(memStreamSmall.Length) - 1)
                 memStreamSmall.Read(bytes, 0, bytes.Length)
                 ltRaster.Dispose()
             End SyncLock

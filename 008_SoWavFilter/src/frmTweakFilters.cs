@@ -229,6 +229,7 @@ namespace SoWavFilter
             }
             // SelectionChangeCommitted fires only on a user pick, not when SelectedItem is set in
             // code. That is why the handler is also called directly below.
+            cbPreset.SelectionChangeCommitted -= cbPreset_SelectedValueChanged;
             cbPreset.SelectionChangeCommitted += cbPreset_SelectedValueChanged;
             BindPresetDropDown();
             // Default gets a new Guid on every load, so it is remembered as an empty string and

@@ -1,6 +1,7 @@
 Imports System.Collections.Concurrent
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Windows.Forms
 Imports DorlaVik
 Imports SoConfigFile
 
@@ -93,6 +94,18 @@ Public Class VideoConferenceTests
     End Sub
 
     <Fact>
+    Public Sub StationVideo_ArrivesAgainAfterTheListeningEndDisconnects()
+        Dim doctor As VideoConference = Nothing, station As VideoConference = Nothing
+        Dim received As New ConcurrentQueue(Of Integer)
+        StartPair(doctor, station)
+        doctor.Disconnect()
+        Assert.True(WaitFor(Function() Not station.IsConnected))
+        AddHandler doctor.FrameReceived, Sub(s, e) received.Enqueue(e.FrameSize)
+        station.Connect()
+        Assert.True(WaitFor(Function() received.Count >= 3))
+    End Sub
+
+    <Fact>
     Public Sub UdpFrame_ReassembledWhenComplete_DroppedWhenAPacketIsMissing()
         Dim doctorUdp As Integer = FreePort()
         Dim doctor As VideoConference = Start("None", FreePort(), doctorUdp, 0, FreePort(), "doctor")
@@ -126,6 +139,31 @@ Public Class VideoConferenceTests
             Assert.True(WaitFor(Function() messages.Contains("DROPPED FRAME #2")))
             Assert.Equal(1, sizes.Count)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub UdpFrame_AfterTheSequenceWrapsToOne_IsShown()
+        Dim doctorUdp As Integer = FreePort()
+        Dim doctor As VideoConference = Start("None", FreePort(), doctorUdp, 0, FreePort(), "doctor")
+        doctor.VideoSource = VideoConference.ShowVideoSource.Remote
+        Dim frames As New ConcurrentQueue(Of Integer)
+        AddHandler doctor.FrameReceived, Sub(s, e) frames.Enqueue(e.FrameNumber)
+        Dim jpeg As Byte()
+        Using bmp As New Bitmap(64, 48), ms As New MemoryStream
+            bmp.Save(ms, Imaging.ImageFormat.Jpeg)
+            jpeg = ms.ToArray()
+        End Using
+        Using udp As New UdpClient()
+            udp.Connect("127.0.0.1", doctorUdp)
+            ' The sender skips 0, so 65535 is followed by 1.
+            For Each sequence In {65535, 1}
+                Dim packet As Byte() = MakePacket(CUShort(sequence), 0, 1, jpeg)
+                udp.Send(packet, packet.Length)
+                Thread.Sleep(200)
+            Next
+        End Using
+        Assert.True(WaitFor(Function() frames.Count = 2))
+        Assert.Equal({65535, 1}, frames.ToArray())
     End Sub
 
     Private Shared Function MakePacket(ByVal sequence As UShort, ByVal packetNumber As UShort, ByVal packetCount As UShort, ByVal data As Byte()) As Byte()
@@ -184,6 +222,25 @@ Public Class VideoConferenceTests
         Assert.True(WaitFor(Function() remoteCount = 0))
         Assert.Empty(Directory.GetFiles(station.PatientStillsPath))
         Assert.Equal({Path.GetFileName(frames(0).Path)}, Directory.GetFiles(station.PatientUploadPath).Select(Function(f) Path.GetFileName(f)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Wizard_OkAfterChoosingADevice_ReportsOK()
+        ' Path.Combine keeps an absolute folder, so the settings file lands in this test's folder.
+        ConfigFile.Instance.LoadCommon(_Folder, "config.xml")
+        Using frm As New FrmWizard()
+            Dim devices As ListBox = CType(frm.Controls.Find("lbDev", True)(0), ListBox)
+            devices.DataSource = New List(Of String)({"None", "Synthetic Camera"})
+            Dim onIdle As EventHandler = Sub(s, e)
+                                             If Not frm.Visible Then Return
+                                             RemoveHandler Application.Idle, onIdle
+                                             devices.SelectedIndex = 1
+                                             CType(frm.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                         End Sub
+            AddHandler Application.Idle, onIdle
+            Assert.Equal(DialogResult.OK, frm.ShowDialog())
+        End Using
+        Assert.Equal("Synthetic Camera", ConfigFile.Instance.GetString("video/device", ""))
     End Sub
 
 End Class

@@ -12,7 +12,8 @@ Public Class CommServerTests
 
     Friend Const Doctors As String =
         "<DOCTORS><DOCTOR><LG>drgreen</LG><PW>heart42</PW><SITEID>101</SITEID><SITENAME>North</SITENAME></DOCTOR>" &
-        "<DOCTOR><LG>drblue</LG><PW>lungs7</PW><SITEID>202</SITEID><SITENAME>Lake</SITENAME></DOCTOR></DOCTORS>"
+        "<DOCTOR><LG>drblue</LG><PW>lungs7</PW><SITEID>202</SITEID><SITENAME>Lake</SITENAME></DOCTOR>" &
+        "<DOCTOR><LG>drred</LG><PW>salt&amp;&lt;pepper&gt;</PW><SITEID>101</SITEID><SITENAME>North</SITENAME></DOCTOR></DOCTORS>"
     Friend Const Stations As String =
         "<STATIONS><CON><CONID>st-1</CONID><DESC>Alice</DESC><FLDID>f-1</FLDID><VITALSESS>0</VITALSESS><SITEID>101</SITEID><SITENAME>North</SITENAME></CON>" &
         "<CON><CONID>st-2</CONID><DESC>Bruno</DESC><FLDID>f-2</FLDID><VITALSESS>-1</VITALSESS><SITEID>101</SITEID><SITENAME>North</SITENAME></CON>" &
@@ -53,6 +54,13 @@ Public Class CommServerTests
     End Sub
 
     <Fact>
+    Public Sub Login_WithMarkupCharactersInThePassword_IsLogged()
+        Connect("drred", "salt&<pepper>")
+
+        Assert.True(WaitFor(Function() _Program.PatientRows().Length = 2))
+    End Sub
+
+    <Fact>
     Public Sub Login_WithAWrongPassword_IsAccessDenied()
         Connect("drgreen", "wrong")
 
@@ -85,6 +93,20 @@ Public Class CommServerTests
                           End Sub)
         Finally
             File.Delete(vitals)
+        End Try
+
+        ' ECG samples, then a sweep of them across the graph the user has widened since.
+        Dim ecg As String = Path.GetTempFileName()
+        Try
+            File.WriteAllBytes(ecg, New Byte(9) {})
+            _Server.Send("ECGSTREAM st-1 @" & ecg)
+            Assert.True(WaitFor(Function() Reach(Reach(Nothing, "frVitalD"), "_FreezeLeadValues") IsNot Nothing))
+            File.WriteAllBytes(ecg, New Byte(8001) {})
+            _Program.OnUi(Sub() CType(Reach(Nothing, "frVitalD"), Form).Width += 400)
+            _Server.Send("ECGSTREAM st-1 @" & ecg)
+            Assert.False(_Program.WasShown("IndexOutOfRangeException"))
+        Finally
+            File.Delete(ecg)
         End Try
 
         _Program.OnUi(Sub() CType(Reach(Nothing, "frVitalD"), Form).Close())

@@ -66,6 +66,21 @@ Public Class StationTests
         Assert.False(audio.AudioConference.IsConnected)
     End Sub
 
+    <Fact>
+    Public Sub AudioWindowClosedByTheUser_OpensAgainOnTheNextClick()
+        _Patients.miAudConf.PerformClick()
+        Dim first As frmAudConf = frAud
+        first.Close()
+
+        _Patients.miAudConf.PerformClick()
+        Try
+            Assert.NotNull(frAud)
+            Assert.NotSame(first, frAud)
+        Finally
+            If frAud IsNot Nothing Then frAud.Close()
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Net_Client.Dispose()
         Net_Client = Nothing

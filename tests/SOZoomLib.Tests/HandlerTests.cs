@@ -44,6 +44,15 @@ namespace SOZoomLib.Tests
             Assert.True(auth >= 0 && join > auth, output);
         }
 
+        [Theory]
+        [InlineData("https://meet.example/j/123456?pwd=abc", "123456")]
+        [InlineData("https://meet.example/j/234567/", "234567")]
+        public void Join_LinkWithQueryOrTrailingSlash_JoinsTheMeetingOfTheLink(string link, string number)
+        {
+            string output = RunHandler("Join KEY SECRET " + link, "SwitchToVideoWall");
+            Assert.Contains("Join meetingNumber=" + number, output);
+        }
+
         [Fact]
         public void MissingArgument_PrintsUsageAndJoinsNothing()
         {
@@ -70,6 +79,28 @@ namespace SOZoomLib.Tests
                 Console.SetOut(console);
             }
             Assert.Contains("Join meetingNumber=654321", output.ToString());
+        }
+
+        [Theory]
+        [InlineData("https://meet.example/j/345678?pwd=abc", "345678")]
+        [InlineData("https://meet.example/j/456789/", "456789")]
+        public void Sdk_LinkWithQueryOrTrailingSlash_JoinsTheMeetingOfTheLink(string link, string number)
+        {
+            TextWriter console = Console.Out;
+            StringWriter output = new StringWriter();
+            Console.SetOut(TextWriter.Synchronized(output));
+            try
+            {
+                dynamic sdk = Microsoft.VisualBasic.Interaction.CreateObject("SOZoomLib.SDK", "");
+                Assert.True(sdk.JoinMeeting("KEY", "SECRET", link));
+                for (int i = 0; i < 600 && !output.ToString().Contains("Join meetingNumber=" + number); i++)
+                    Thread.Sleep(100);
+            }
+            finally
+            {
+                Console.SetOut(console);
+            }
+            Assert.Contains("Join meetingNumber=" + number, output.ToString());
         }
     }
 }

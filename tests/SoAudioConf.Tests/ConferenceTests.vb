@@ -43,6 +43,7 @@ Public Class ConferenceTests
         Using conf As New Conference
             conf.InitializeClientMode("127.0.0.1")
             Dim shownRate As String = Nothing
+            Dim result As DialogResult
             Dim onIdle As EventHandler =
                 Sub(s, e)
                     Dim dlg As Form = Application.OpenForms.OfType(Of frmSetup)().FirstOrDefault()
@@ -52,11 +53,13 @@ Public Class ConferenceTests
                     CType(dlg.Controls.Find("lbDev", True)(0), ListBox).SelectedIndex = 1
                     Click(dlg, "btnUseDefaults")
                     Click(dlg, "btnOK")
+                    result = dlg.DialogResult
                 End Sub
             AddHandler Application.Idle, onIdle
             conf.Wizard()
 
             Assert.Equal("44100", shownRate)
+            Assert.Equal(DialogResult.OK, result)
             Assert.Equal("Stand-in Microphone", Config.GetString("audio/device", ""))
             Assert.Equal(400, Config.GetInteger("audio/bufferMilliseconds", 0))
             Assert.Equal(8000, Config.GetInteger("audio/samplesPerSecond", 0))
@@ -117,6 +120,20 @@ Public Class ConferenceTests
             Assert.False(conf.IsConnected)
             Assert.False(conf.Gate.Active)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub DisposeShutsTheGateDown()
+        Dim conf As New Conference
+        Dim disconnected As Integer
+        AddHandler conf.Disconnected, Sub() disconnected += 1
+        conf.InitializeClientMode("127.0.0.1")
+        conf.ConnectToServer("127.0.0.1")
+        Dim gate As AxVCProX.AxvcproMediaGateX = conf.Gate
+
+        conf.Dispose()
+        Assert.False(gate.Active)
+        Assert.True(disconnected > 0)
     End Sub
 
     <Fact>

@@ -190,7 +190,7 @@ Public Class SoStethTests
     End Function
 
     <Fact>
-    Public Sub SetupListsPairedStethoscopesAndOKSavesTheChoice()
+    Public Sub SetupListsPairedStethoscopesOKSavesTheChoiceAndReopeningSelectsIt()
         _Config.SetString("bluetooth/pairedStethoscopes", "SN-1;SN-2")
         WithSetupDialog(
             Sub(dialog)
@@ -206,6 +206,12 @@ Public Class SoStethTests
         saved.LoadCommon(_Folder, "configDoctor.xml")
         Assert.Equal("Bluetooth", saved.GetString("steth/type", ""))
         Assert.Equal("SN-2", saved.GetString("steth/port", ""))
+
+        WithSetupDialog(
+            Sub(dialog)
+                Assert.Equal("SN-2", Find(Of ComboBox)(dialog, "cbBluetooth").SelectedItem.ToString())
+                Find(Of Button)(dialog, "Cancel_Button").PerformClick()
+            End Sub)
     End Sub
 
     <Fact>

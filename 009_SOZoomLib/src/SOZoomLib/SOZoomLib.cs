@@ -23,13 +23,14 @@ namespace SOZoomLib
     {
         private string JoinMeeting_URL { get; set; }
         /// <summary>
-        /// Same rule as the console tool: the text after the last '/' is the meeting number.
+        /// Same rule as the console tool: the last non-empty path segment of the link, without its
+        /// query or fragment, is the meeting number.
         /// </summary>
         private string JoinMeeting_ID { get
             {
                 if (!string.IsNullOrEmpty(JoinMeeting_URL))
                 {
-                    var tsplit = JoinMeeting_URL.Split('/').ToList();
+                    var tsplit = JoinMeeting_URL.Split('?', '#')[0].Split(new[] { '/' }, StringSplitOptions.RemoveEmptyEntries).ToList();
                     if (tsplit != null && tsplit.Count > 0)
                     {
                         return tsplit.Last();

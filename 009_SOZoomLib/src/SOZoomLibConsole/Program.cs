@@ -9,16 +9,14 @@ namespace SOZoomLibConsole
     {
         private static string JoinMeeting_URL { get; set; }
         /// <summary>
-        /// Meeting number is whatever follows the last '/' in the link; a trailing slash or a query
-        /// string leaves it empty or non-numeric.
+        /// Meeting number is the last non-empty path segment of the link, without its query or
+        /// fragment.
         /// </summary>
         private static string JoinMeeting_ID { get
             {
                 if (!string.IsNullOrEmpty( JoinMeeting_URL))
                 {
-                    // Split always returns at least one element, so the count test never fails for
-                    // a non-empty link.
-                    var tsplit = JoinMeeting_URL.Split('/').ToList();
+                    var tsplit = JoinMeeting_URL.Split('?', '#')[0].Split(new[] { '/' }, StringSplitOptions.RemoveEmptyEntries).ToList();
                     if (tsplit != null &&tsplit.Count > 0)
                     {
                         return tsplit.Last();
