@@ -1072,7 +1072,7 @@ Public Class VideoConference
 
     Private Sub ConnectUsingUdp(ByVal address As String, ByVal port As Short)
         StartUdpListen()
-        If Not _UdpSend Is Nothing Then _UdpSend.Close()
+        DisconnectUDP()
         _UdpSend = New UdpClient()
         _UdpSend.Connect(address, port)
     End Sub

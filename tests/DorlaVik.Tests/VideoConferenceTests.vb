@@ -106,13 +106,17 @@ Public Class VideoConferenceTests
     End Sub
 
     <Fact>
-    Public Sub UdpFrame_ReassembledWhenComplete_DroppedWhenAPacketIsMissing()
+    Public Sub UdpFrame_ReassembledWhenComplete_DroppedWhenAPacketIsMissing_ShownAfterTheSequenceWraps()
         Dim doctorUdp As Integer = FreePort()
         Dim doctor As VideoConference = Start("None", FreePort(), doctorUdp, 0, FreePort(), "doctor")
         doctor.VideoSource = VideoConference.ShowVideoSource.Remote
         Dim sizes As New ConcurrentQueue(Of Integer)
+        Dim frames As New ConcurrentQueue(Of Integer)
         Dim messages As New ConcurrentQueue(Of String)
-        AddHandler doctor.FrameReceived, Sub(s, e) sizes.Enqueue(e.FrameSize)
+        AddHandler doctor.FrameReceived, Sub(s, e)
+                                             sizes.Enqueue(e.FrameSize)
+                                             frames.Enqueue(e.FrameNumber)
+                                         End Sub
         AddHandler doctor.StatusMessage, Sub(s, e) messages.Enqueue(e.Message)
 
         Dim jpeg As Byte()
@@ -138,32 +142,16 @@ Public Class VideoConferenceTests
             Next
             Assert.True(WaitFor(Function() messages.Contains("DROPPED FRAME #2")))
             Assert.Equal(1, sizes.Count)
-        End Using
-    End Sub
 
-    <Fact>
-    Public Sub UdpFrame_AfterTheSequenceWrapsToOne_IsShown()
-        Dim doctorUdp As Integer = FreePort()
-        Dim doctor As VideoConference = Start("None", FreePort(), doctorUdp, 0, FreePort(), "doctor")
-        doctor.VideoSource = VideoConference.ShowVideoSource.Remote
-        Dim frames As New ConcurrentQueue(Of Integer)
-        AddHandler doctor.FrameReceived, Sub(s, e) frames.Enqueue(e.FrameNumber)
-        Dim jpeg As Byte()
-        Using bmp As New Bitmap(64, 48), ms As New MemoryStream
-            bmp.Save(ms, Imaging.ImageFormat.Jpeg)
-            jpeg = ms.ToArray()
-        End Using
-        Using udp As New UdpClient()
-            udp.Connect("127.0.0.1", doctorUdp)
             ' The sender skips 0, so 65535 is followed by 1.
             For Each sequence In {65535, 1}
                 Dim packet As Byte() = MakePacket(CUShort(sequence), 0, 1, jpeg)
                 udp.Send(packet, packet.Length)
                 Thread.Sleep(200)
             Next
+            Assert.True(WaitFor(Function() frames.Count = 3))
+            Assert.Equal({1, 65535, 1}, frames.ToArray())
         End Using
-        Assert.True(WaitFor(Function() frames.Count = 2))
-        Assert.Equal({65535, 1}, frames.ToArray())
     End Sub
 
     Private Shared Function MakePacket(ByVal sequence As UShort, ByVal packetNumber As UShort, ByVal packetCount As UShort, ByVal data As Byte()) As Byte()

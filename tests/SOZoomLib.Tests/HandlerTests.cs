@@ -35,22 +35,16 @@ namespace SOZoomLib.Tests
             return output.ToString();
         }
 
-        [Fact]
-        public void Join_AuthenticatesThenJoinsTheMeetingOfTheLink()
-        {
-            string output = RunHandler("Join KEY SECRET https://meet.example/j/123456", "SwitchToVideoWall");
-            int auth = output.IndexOf("onAuthenticationReturn AUTHRET_SUCCESS");
-            int join = output.IndexOf("Join meetingNumber=123456");
-            Assert.True(auth >= 0 && join > auth, output);
-        }
-
         [Theory]
+        [InlineData("https://meet.example/j/123456", "123456")]
         [InlineData("https://meet.example/j/123456?pwd=abc", "123456")]
         [InlineData("https://meet.example/j/234567/", "234567")]
-        public void Join_LinkWithQueryOrTrailingSlash_JoinsTheMeetingOfTheLink(string link, string number)
+        public void Join_AuthenticatesThenJoinsTheMeetingOfTheLink(string link, string number)
         {
             string output = RunHandler("Join KEY SECRET " + link, "SwitchToVideoWall");
-            Assert.Contains("Join meetingNumber=" + number, output);
+            int auth = output.IndexOf("onAuthenticationReturn AUTHRET_SUCCESS");
+            int join = output.IndexOf("Join meetingNumber=" + number);
+            Assert.True(auth >= 0 && join > auth, output);
         }
 
         [Fact]
@@ -61,30 +55,11 @@ namespace SOZoomLib.Tests
             Assert.DoesNotContain("SDKAuth", output);
         }
 
-        [Fact]
-        public void Sdk_CreatedByProgId_JoinsTheMeeting()
-        {
-            TextWriter console = Console.Out;
-            StringWriter output = new StringWriter();
-            Console.SetOut(TextWriter.Synchronized(output));
-            try
-            {
-                dynamic sdk = Microsoft.VisualBasic.Interaction.CreateObject("SOZoomLib.SDK", "");
-                Assert.True(sdk.JoinMeeting("KEY", "SECRET", "https://meet.example/j/654321"));
-                for (int i = 0; i < 600 && !output.ToString().Contains("Join meetingNumber=654321"); i++)
-                    Thread.Sleep(100);
-            }
-            finally
-            {
-                Console.SetOut(console);
-            }
-            Assert.Contains("Join meetingNumber=654321", output.ToString());
-        }
-
         [Theory]
+        [InlineData("https://meet.example/j/654321", "654321")]
         [InlineData("https://meet.example/j/345678?pwd=abc", "345678")]
         [InlineData("https://meet.example/j/456789/", "456789")]
-        public void Sdk_LinkWithQueryOrTrailingSlash_JoinsTheMeetingOfTheLink(string link, string number)
+        public void Sdk_CreatedByProgId_JoinsTheMeetingOfTheLink(string link, string number)
         {
             TextWriter console = Console.Out;
             StringWriter output = new StringWriter();
