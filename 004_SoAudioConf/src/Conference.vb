@@ -142,8 +142,8 @@ Public Class Conference
     ''' </summary>
     ''' <param name="LocalIPAddress">Network address to send packets from</param>
     Private Sub ConfigureGate(ByVal LocalIPAddress As String)
-        Dim SoundQuality As String = ""
-        Dim Chan, BufferMS, SamplesPerSecond, Bits As Integer
+        Dim DeviceName As String = ""
+        Dim DeviceIndex, BufferMS, SamplesPerSecond, Bits As Integer
 
         ' These defaults apply when the settings file lacks a key.
         BufferMS = 400
@@ -153,7 +153,7 @@ Public Class Conference
         Dim Config As ConfigFile = ConfigFile.Instance()
 
         'get settings from the config file
-        SoundQuality = Config.GetString("audio/device", "")
+        DeviceName = Config.GetString("audio/device", "")
         BufferMS = Config.GetInteger("audio/bufferMilliseconds", BufferMS)
         SamplesPerSecond = Config.GetInteger("audio/samplesPerSecond", SamplesPerSecond)
         Bits = Config.GetInteger("audio/bitsPerSample", Bits)
@@ -168,11 +168,11 @@ Public Class Conference
         Gate.DeviceId = 0
 
         ' find propper device
-        For Chan = 0 To waveIn.GetDeviceCount - 1
+        For DeviceIndex = 0 To waveIn.GetDeviceCount - 1
             ' If several devices match, the last one wins. If none matches, including an empty
             ' audio/device setting, device 0 is kept.
-            If SoundQuality = waveIn.GetDeviceName(Chan) Then
-                Gate.DeviceId = Chan
+            If DeviceName = waveIn.GetDeviceName(DeviceIndex) Then
+                Gate.DeviceId = DeviceIndex
             End If
         Next
 
