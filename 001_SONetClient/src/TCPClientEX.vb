@@ -49,10 +49,10 @@ Public Class TCPClientEX
                     If s.Poll(0, Net.Sockets.SelectMode.SelectRead) Then
                         ' Upper bound 1, so two bytes. Peek leaves any pending data for the
                         ' real reader.
-                        Dim g As Byte() = New Byte(1) {}
+                        Dim peekBuffer As Byte() = New Byte(1) {}
                         ' Readable with zero bytes means the remote side closed the
                         ' connection.
-                        If s.Receive(g, Net.Sockets.SocketFlags.Peek) = 0 Then
+                        If s.Receive(peekBuffer, Net.Sockets.SocketFlags.Peek) = 0 Then
                             Return False
                         End If
                     End If
@@ -82,8 +82,8 @@ Public Class TCPClientEX
         Get
             Dim s As System.Net.Sockets.Socket = MyBase.Client
             If Not s Is Nothing Then
-                Dim rep As System.Net.EndPoint = s.LocalEndPoint
-                Dim sa As System.Net.SocketAddress = rep.Serialize
+                Dim localEP As System.Net.EndPoint = s.LocalEndPoint
+                Dim sa As System.Net.SocketAddress = localEP.Serialize
                 Return sa(4) & "." & sa(5) & "." & sa(6) & "." & sa(7)
             End If
             Return String.Empty
