@@ -83,7 +83,7 @@ Public Class NetManager
 
     Public ReadOnly Property TotalRequestedUploadBandwidth As Integer
         Get
-            Dim _totalRequestedUploadBandwidth As Integer = 0
+            Dim totalUpload As Integer = 0
             ' Copy the list under the lock, then sum outside it. Add and Remove on other
             ' threads then cannot break the For Each, and the lock is not held while each
             ' client is read.
@@ -92,23 +92,23 @@ Public Class NetManager
                 netClients.AddRange(_NetClients)
             End SyncLock
             For Each client In netClients
-                _totalRequestedUploadBandwidth = _totalRequestedUploadBandwidth + client.RequestedUploadBandwidth
+                totalUpload = totalUpload + client.RequestedUploadBandwidth
             Next
-            Return _totalRequestedUploadBandwidth
+            Return totalUpload
         End Get
     End Property
 
     Public ReadOnly Property TotalRequestedDownloadBandwidth As Integer
         Get
-            Dim _totalRequestedDownloadBandwidth As Integer = 0
+            Dim totalDownload As Integer = 0
             Dim netClients As New List(Of NetClient)
             SyncLock (_NetClientsLock)
                 netClients.AddRange(_NetClients)
             End SyncLock
             For Each client In netClients
-                _totalRequestedDownloadBandwidth = _totalRequestedDownloadBandwidth + client.RequestedDownloadBandwidth
+                totalDownload = totalDownload + client.RequestedDownloadBandwidth
             Next
-            Return _totalRequestedDownloadBandwidth
+            Return totalDownload
         End Get
     End Property
 
