@@ -83,23 +83,23 @@ Public Class frmSetup
         ConfigurationFactory.RegisterLogger(Of Log4NetLogger)()
         Dim bluetooth As IBluetoothManager = ConfigurationFactory.GetBluetoothManager()
 
-        Dim ps As IList(Of Stethoscope)
+        Dim pairedDevices As IList(Of Stethoscope)
         Try
-            ps = bluetooth.GetPairedDevices()
+            pairedDevices = bluetooth.GetPairedDevices()
         Catch ex As PlatformNotSupportedException
             MessageBox.Show("Could not find the computer's Bluetooth antenna. Make sure the Bluetooth antenna is plugged in and Bluetooth is enabled.")
         Catch ex As System.Exception
             MessageBox.Show(ex.Message)
         End Try
-        ' ps stays Nothing when GetPairedDevices threw, so after the error message the list is
+        ' pairedDevices stays Nothing when GetPairedDevices threw, so after the error message the list is
         ' left empty.
-        If ps Is Nothing = False Then
+        If pairedDevices Is Nothing = False Then
             Dim device As Stethoscope
-            For Each device In ps
+            For Each device In pairedDevices
                 cbBluetooth.Items.Add(device)
             Next
 
-            If ps.Count > 0 Then
+            If pairedDevices.Count > 0 Then
                 cbBluetooth.SelectedIndex = 0
                 For I As Integer = 0 To cbBluetooth.Items.Count - 1 Step 1
                     If (CType(cbBluetooth.Items.Item(I), Stethoscope).SerialNumber = port) Then
