@@ -59,28 +59,28 @@ namespace SoWavFilter
             /// CutOffFreqAbove holds the range bar's upper mark (RangeMaximum, default 337) and
             /// CutOffFreqBelow its lower mark (RangeMinimum, default 152).
             /// </summary>
-            private int _fromFreq;
+            private int _cutOffFreqAbove;
             public int CutOffFreqAbove
             {
                 get
                 {
-                    return _fromFreq;
+                    return _cutOffFreqAbove;
                 }
                 set
                 {
-                    _fromFreq = value;
+                    _cutOffFreqAbove = value;
                 }
             }
-            private int _toFreq;
+            private int _cutOffFreqBelow;
             public int CutOffFreqBelow
             {
                 get
                 {
-                    return _toFreq;
+                    return _cutOffFreqBelow;
                 }
                 set
                 {
-                    _toFreq = value;
+                    _cutOffFreqBelow = value;
                 }
             }
 
