@@ -229,8 +229,8 @@ namespace SoWavFilter
             }
             // SelectionChangeCommitted fires only on a user pick, not when SelectedItem is set in
             // code. That is why the handler is also called directly below.
-            cbPreset.SelectionChangeCommitted -= cbPreset_SelectedValueChanged;
-            cbPreset.SelectionChangeCommitted += cbPreset_SelectedValueChanged;
+            cbPreset.SelectionChangeCommitted -= cbPreset_SelectionChangeCommitted;
+            cbPreset.SelectionChangeCommitted += cbPreset_SelectionChangeCommitted;
             BindPresetDropDown();
             // Default gets a new Guid on every load, so it is remembered as an empty string and
             // found by name instead.
@@ -238,13 +238,13 @@ namespace SoWavFilter
             if (!string.IsNullOrEmpty(lastFilterPreset))
             {
                 cbPreset.SelectedItem = filterPresets.Where(x => x.Guid.ToString() == lastFilterPreset).FirstOrDefault();
-                cbPreset_SelectedValueChanged(this, new EventArgs());
+                cbPreset_SelectionChangeCommitted(this, new EventArgs());
 
             }
             else
             {
                 cbPreset.SelectedItem = filterPresets.Where(x => x.Name.ToString() == "Default").FirstOrDefault();
-                cbPreset_SelectedValueChanged(this, new EventArgs());
+                cbPreset_SelectionChangeCommitted(this, new EventArgs());
             }
 
 
@@ -271,7 +271,7 @@ namespace SoWavFilter
                 // so a deleted index is at least 1. For example, deleting the preset at index 3
                 // selects index 2.
                 cbPreset.SelectedItem = cbPreset.Items[lastIndexUsed - 1];
-                cbPreset_SelectedValueChanged(this, new EventArgs());
+                cbPreset_SelectionChangeCommitted(this, new EventArgs());
             }
         }
 
@@ -296,7 +296,7 @@ namespace SoWavFilter
             filterPresets.Add(defaultPreset);
         }
 
-        private void cbPreset_SelectedValueChanged(object sender, EventArgs e)
+        private void cbPreset_SelectionChangeCommitted(object sender, EventArgs e)
         {
             FilterPreset loaded = cbPreset.SelectedItem as FilterPreset;
 
