@@ -371,7 +371,7 @@ namespace SoWavFilter
 
         private void soRangeBar1_RangeChanging(object sender, EventArgs e)
         {
-            GetUsingRange();
+            ApplyFilterRange();
         }
 
         private void rbLPFFirst_CheckedChanged(object sender, EventArgs e)
@@ -387,12 +387,12 @@ namespace SoWavFilter
 
         private void chkHPF_CheckedChanged(object sender, EventArgs e)
         {
-            GetUsingRange();
+            ApplyFilterRange();
         }
 
         private void chkLPF_CheckedChanged(object sender, EventArgs e)
         {
-            GetUsingRange();
+            ApplyFilterRange();
         }
 
         private void tbLPFBandwidth_Scroll(object sender, EventArgs e)
@@ -424,7 +424,7 @@ namespace SoWavFilter
             filters.FinalGain = trackBar.Value;
         }
 
-        private void GetUsingRange()
+        private void ApplyFilterRange()
         {
             // Enable flags follow the checkboxes, and only an enabled filter's mark is shown. Both
             // cut-offs are still copied from the range bar, even for a disabled filter.
