@@ -400,15 +400,15 @@ namespace SoWavFilter
             TrackBar trackBar = (sender as TrackBar);
             // The bandwidth is the trackbar value divided by 5. The range 1 to 50 gives 0.2 to 10,
             // so the defaults 6 and 20 give 1.2 and 4.
-            lblLPFBandwidth.Text = "Bandwidth/Quality: " + ((double.Parse(trackBar.Value.ToString()) / 5).ToString());
-            filters.LPFBandWidth = float.Parse(trackBar.Value.ToString()) / 5;
+            lblLPFBandwidth.Text = "Bandwidth/Quality: " + (trackBar.Value / 5.0).ToString();
+            filters.LPFBandWidth = trackBar.Value / 5f;
         }
 
         private void tbHPFBandwidth_Scroll(object sender, EventArgs e)
         {
             TrackBar trackBar = (sender as TrackBar);
-            lblHPFBandwidth.Text = "Bandwidth/Quality: " + ((double.Parse(trackBar.Value.ToString()) / 5).ToString());
-            filters.HPFBandWidth = float.Parse(trackBar.Value.ToString()) / 5;
+            lblHPFBandwidth.Text = "Bandwidth/Quality: " + (trackBar.Value / 5.0).ToString();
+            filters.HPFBandWidth = trackBar.Value / 5f;
         }
 
         private void soRangeBar1_Load(object sender, EventArgs e)
