@@ -237,13 +237,13 @@ namespace SoWavFilter
             string lastFilterPreset = configFile.GetString("steth/LastFilterPreset", "");
             if (!string.IsNullOrEmpty(lastFilterPreset))
             {
-                cbPreset.SelectedItem = filterPresets.Where(x => x.Guid.ToString() == lastFilterPreset).FirstOrDefault();
+                cbPreset.SelectedItem = filterPresets.Where(x => x.Guid == lastFilterPreset).FirstOrDefault();
                 cbPreset_SelectionChangeCommitted(this, new EventArgs());
 
             }
             else
             {
-                cbPreset.SelectedItem = filterPresets.Where(x => x.Name.ToString() == "Default").FirstOrDefault();
+                cbPreset.SelectedItem = filterPresets.Where(x => x.Name == "Default").FirstOrDefault();
                 cbPreset_SelectionChangeCommitted(this, new EventArgs());
             }
 
