@@ -98,11 +98,6 @@ namespace SOZoomLib
         {
             List<string> allIds = new List<string>();
 
-            // This handle is built but never passed anywhere.
-            HWNDDotNet tHWND = new HWNDDotNet();
-            tHWND.value = 1;
-
-
             ICameraInfoDotNetWrap[] tCameraList = CZoomSDKeDotNetWrap.Instance.GetSettingServiceWrap().GetVideoSettings().GetCameraList();
             if (tCameraList != null && tCameraList.Length > 0)
             {
