@@ -151,7 +151,7 @@ namespace SOZoomLib
 
 
             // Initialize SDK
-            SDKError err = CZoomSDKeDotNetWrap.Instance.Initialize(tInitParam);
+            CZoomSDKeDotNetWrap.Instance.Initialize(tInitParam);
         }
     }
 }

@@ -39,7 +39,7 @@ namespace SOZoomLibConsole
                 tInitParam.web_domain = "https://zoom.us";
 
                 // Initialize SDK
-                SDKError err = CZoomSDKeDotNetWrap.Instance.Initialize(tInitParam);
+                CZoomSDKeDotNetWrap.Instance.Initialize(tInitParam);
 
                 // Run the authentication process on a new thread
                 Thread t1 = new Thread(new ThreadStart(()=> {
