@@ -1088,14 +1088,14 @@ Public Class VideoConference
             _UdbBuffer = New Byte(BufferSize) {}
             _LastReceivedSequenceNumber = 0
             _ReceiveSocket.BeginReceiveFrom(_UdbBuffer, 0, _UdbBuffer.Length, _
-                SocketFlags.None, _UdpEndPoint, AddressOf UdpReceive3, Nothing)
+                SocketFlags.None, _UdpEndPoint, AddressOf UdpReceive, Nothing)
         Catch ex As Exception
             Trace.WriteLine(ex.ToString, "DorlaVik.VideoConference")
         Finally
         End Try
     End Sub
 
-    Private Sub UdpReceive3(ByVal ar As IAsyncResult)
+    Private Sub UdpReceive(ByVal ar As IAsyncResult)
         Dim receiveBytes As Byte() = Nothing
         If _StopRequested OrElse _ReceiveSocket Is Nothing Then Exit Sub
         Try
@@ -1109,7 +1109,7 @@ Public Class VideoConference
         Finally
             If (Not _StopRequested) AndAlso (Not _ReceiveSocket Is Nothing) Then
                 _ReceiveSocket.BeginReceiveFrom(_UdbBuffer, 0, _UdbBuffer.Length, _
-                    SocketFlags.None, _UdpEndPoint, AddressOf UdpReceive3, Nothing)
+                    SocketFlags.None, _UdpEndPoint, AddressOf UdpReceive, Nothing)
             End If
         End Try
         Try
