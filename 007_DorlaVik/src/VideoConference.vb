@@ -199,7 +199,7 @@ Public Class VideoConference
     Private _MaxMsPerFrame As Integer
     Private _LastWakeupTimeMs As Object
     Private _UdpEndPoint As IPEndPoint
-    Private _UdbBuffer As Byte()
+    Private _UdpBuffer As Byte()
     Private _ReceiveSocket As Socket
 
 
@@ -1085,9 +1085,9 @@ Public Class VideoConference
             _ReceiveSocket.ReceiveBufferSize = 500000
             _ReceiveSocket.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
             _ReceiveSocket.Bind(CType(_UdpEndPoint, EndPoint))
-            _UdbBuffer = New Byte(BufferSize) {}
+            _UdpBuffer = New Byte(BufferSize) {}
             _LastReceivedSequenceNumber = 0
-            _ReceiveSocket.BeginReceiveFrom(_UdbBuffer, 0, _UdbBuffer.Length, _
+            _ReceiveSocket.BeginReceiveFrom(_UdpBuffer, 0, _UdpBuffer.Length, _
                 SocketFlags.None, _UdpEndPoint, AddressOf UdpReceive, Nothing)
         Catch ex As Exception
             Trace.WriteLine(ex.ToString, "DorlaVik.VideoConference")
@@ -1101,14 +1101,14 @@ Public Class VideoConference
         Try
             Dim bytesRead As Integer = _ReceiveSocket.EndReceiveFrom(ar, _UdpEndPoint)
             ReDim receiveBytes(bytesRead - 1)
-            System.Buffer.BlockCopy(_UdbBuffer, 0, receiveBytes, 0, bytesRead)
+            System.Buffer.BlockCopy(_UdpBuffer, 0, receiveBytes, 0, bytesRead)
         Catch ex As Exception
             Trace.WriteLine(ex.ToString, "DorlaVik.VideoConference")
             RaiseStatus(ex.ToString)
             Exit Sub
         Finally
             If (Not _StopRequested) AndAlso (Not _ReceiveSocket Is Nothing) Then
-                _ReceiveSocket.BeginReceiveFrom(_UdbBuffer, 0, _UdbBuffer.Length, _
+                _ReceiveSocket.BeginReceiveFrom(_UdpBuffer, 0, _UdpBuffer.Length, _
                     SocketFlags.None, _UdpEndPoint, AddressOf UdpReceive, Nothing)
             End If
         End Try
