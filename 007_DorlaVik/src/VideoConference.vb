@@ -676,7 +676,7 @@ Public Class VideoConference
             Case "JPEG"
                 _VideoCodec = RasterImageFormat.Jpeg
             Case Else
-                _VideoCodec = CType(164, RasterImageFormat)
+                _VideoCodec = RasterImageFormat.J2k
         End Select
         Me.LoadDeviceFriendlyNameMap(config)
         Me.InitializeVideoDevice(config, deviceName)
@@ -1014,7 +1014,7 @@ Public Class VideoConference
             _CtrlVideoPreview.SetImageAndStatus(Nothing, String.Empty)
         Catch e As SocketException
             Select Case e.ErrorCode
-                Case 10061
+                Case SocketError.ConnectionRefused
                     MsgBox(My.Resources.Error_UnableToConnect, MsgBoxStyle.Exclamation)
                 Case Else
                     MsgBox(e.Message, MsgBoxStyle.Exclamation)
@@ -1187,7 +1187,7 @@ Public Class VideoConference
                     'we got all the packets; process them
                     'packets arrive in reverse order and we need to insert them in proper order
                     For idx As Integer = _LastReceivedPacketNumberData.Count - 1 To 0 Step -1
-                        frameMemory.Write(_LastReceivedPacketNumberData(CType(idx, UInt16)), 7, _LastReceivedPacketNumberData(CType(idx, UInt16)).Length - 7)
+                        frameMemory.Write(_LastReceivedPacketNumberData(CType(idx, UInt16)), UDPVideoFrameHeaderLen, _LastReceivedPacketNumberData(CType(idx, UInt16)).Length - UDPVideoFrameHeaderLen)
                     Next
                     SendAckVideoFrame(sequence)
                     'send frame to display
