@@ -376,7 +376,7 @@ Public Class VideoConference
     End Property
     Public ReadOnly Property VideoCaptureFrameSize() As Size
         Get
-            Dim preferredFrameSize, captureSizeFormat As Size
+            Dim captureSizeFormat As Size
             If (Not (_SelectedCamera Is Nothing)) Then
                 captureSizeFormat.Width = _SelectedCamera.CaptureWidth
                 captureSizeFormat.Height = _SelectedCamera.CaptureHeight
@@ -616,8 +616,7 @@ Public Class VideoConference
             End SyncLock
 
             If Not frameToPlay Is Nothing Then
-                Dim status As String = Nothing
-                _CtrlVideoPreview.SetImageAndStatus(frameToPlay, status)
+                _CtrlVideoPreview.SetImageAndStatus(frameToPlay, Nothing)
             End If
             If (Not _StopRequested) Then _NextFrameToPlayWaitHandle.WaitOne()
         End While
@@ -633,7 +632,6 @@ Public Class VideoConference
         RasterCodecs.Startup()
         SyncLock _CodecsLockObject
             _Codecs = New RasterCodecs()
-            Dim c = _Codecs
         End SyncLock
     End Sub
 #End Region
@@ -854,7 +852,6 @@ Public Class VideoConference
             frameSizeBytes = memStream.Length
             If (_TransmitVideo) Then
                 SyncLock _NextFrameToSendLockObject
-                    Dim existingFrame = _NextFrameToSend
                     _NextFrameToSend = bytesDst
                 End SyncLock
                 _NextFrameToSendWaitHandle.Set()
@@ -1301,7 +1298,6 @@ Public Class VideoConference
 
     Private Sub SendNextVideoFrame()
         Dim bytes As Byte() = Nothing
-        Dim pauseWaitHandle As New AutoResetEvent(False)
         SetCurrentThreadCulture()
         While Not _StopRequested
             Try
@@ -1321,7 +1317,6 @@ Public Class VideoConference
                         Dim packetNumber As Integer
                         Dim dgram As Byte()
                         Dim pkgSize As Short
-                        Dim adjustedDgramSize As Integer
 
                         packetCount = CType(Ceiling([Decimal].Divide(bytes.Length, UDPPacketSize)), UInt16)
                         packetNumber = packetCount - 1
@@ -1332,14 +1327,12 @@ Public Class VideoConference
                                 SendVideoFramePacket(dgram, packetNumber, packetCount, CShort(pkgSize + UDPVideoFrameHeaderLen))
                                 packetNumber -= 1
                                 pkgSize = CShort(bmemstream.Read(dgram, UDPVideoFrameHeaderLen, UDPPacketSize))
-                                adjustedDgramSize = CInt(120000 / ConferencingBytesPerSecond)
                             End While
                         End Using
                     Else
                         Dim dgram As Byte() = New Byte(bytes.Length + UDPVideoFrameHeaderLen - 1) {}
                         Array.Copy(bytes, 0, dgram, UDPVideoFrameHeaderLen, bytes.Length)
                         SendVideoFramePacket(dgram, 0, 1, CShort(bytes.Length + UDPVideoFrameHeaderLen))
-                        Dim adjustedDgramSize As Integer = CInt(120000 / ConferencingBytesPerSecond)
                     End If
 
                     AddFrameLatency(_LastSendSequenceNumber)
