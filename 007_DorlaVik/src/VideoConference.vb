@@ -1081,7 +1081,7 @@ Public Class VideoConference
             _ReceiveSocket = New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
             _ReceiveSocket.ReceiveBufferSize = 500000
             _ReceiveSocket.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
-            _ReceiveSocket.Bind(CType(_UdpEndPoint, EndPoint))
+            _ReceiveSocket.Bind(_UdpEndPoint)
             _UdpBuffer = New Byte(BufferSize) {}
             _LastReceivedSequenceNumber = 0
             _ReceiveSocket.BeginReceiveFrom(_UdpBuffer, 0, _UdpBuffer.Length, _
@@ -1428,7 +1428,7 @@ Public Class VideoConference
         Array.Copy(bytesSequence, 0, b, 1, 2)
         Array.Copy(bytesPacketNumber, 0, b, 3, 2)
         Array.Copy(bytesPacketCount, 0, b, 5, 2)
-        UdpSend(b, CInt(length))
+        UdpSend(b, length)
 
     End Sub
 
