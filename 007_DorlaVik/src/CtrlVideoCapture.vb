@@ -179,7 +179,7 @@ Public Class CtrlVideoCapture
     ''' Both radio buttons raise this event when the mode switches, so the size command can go out
     ''' more than once.
     ''' </summary>
-    Private Sub radHighQuality_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radLargeStill.CheckedChanged, radFastVideo.CheckedChanged
+    Private Sub radSizeMode_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radLargeStill.CheckedChanged, radFastVideo.CheckedChanged
         If _VideoConference.IsConnected Then
             If radLargeStill.Checked Then
                 _VideoConference.SendCommandSizeMode(VideoConference.SizeMode.LargeStill)

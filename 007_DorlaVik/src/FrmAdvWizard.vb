@@ -221,7 +221,7 @@ Public Class FrmAdvWizard
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
-    Private Sub lbDev_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstDevices.SelectedIndexChanged
+    Private Sub lstDevices_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstDevices.SelectedIndexChanged
         If _IsLoaded And Me.lstDevices.SelectedIndex >= 0 Then
             Me.btnOK.Enabled = True
             Me.btnApply.Enabled = True
