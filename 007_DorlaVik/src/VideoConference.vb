@@ -710,18 +710,18 @@ Public Class VideoConference
             End If
         Next
         If (Not _SelectedCamera Is Nothing) Then
-            Dim initMatrixHeight, initMatrixWidth As Integer
+            Dim captureHeight, captureWidth As Integer
             Dim deviceNodeName As String = "video/deviceConfig[@name=""" & deviceName & """]"
-            initMatrixWidth = config.GetInteger(deviceNodeName & "/captureWidth", -1)
-            If (initMatrixWidth < 0) Then
-                initMatrixWidth = config.GetInteger("video/captureWidth", 0)
+            captureWidth = config.GetInteger(deviceNodeName & "/captureWidth", -1)
+            If (captureWidth < 0) Then
+                captureWidth = config.GetInteger("video/captureWidth", 0)
             End If
-            initMatrixHeight = config.GetInteger(deviceNodeName & "/captureHeight", -1)
-            If (initMatrixHeight < 0) Then
-                initMatrixHeight = config.GetInteger("video/captureHeight", 0)
+            captureHeight = config.GetInteger(deviceNodeName & "/captureHeight", -1)
+            If (captureHeight < 0) Then
+                captureHeight = config.GetInteger("video/captureHeight", 0)
             End If
-            _SelectedCamera.CaptureWidth = initMatrixWidth
-            _SelectedCamera.CaptureHeight = initMatrixHeight
+            _SelectedCamera.CaptureWidth = captureWidth
+            _SelectedCamera.CaptureHeight = captureHeight
             _StopRequested = False
             _CaptureStopwatch = Stopwatch.StartNew
             _GrabFrameLastMs = 0
