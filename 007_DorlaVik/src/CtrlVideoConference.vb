@@ -1,12 +1,12 @@
 Public Class CtrlVideoConference
 
+    Private _VideoConference As VideoConference
+    Private _CtrlVideoCapture As CtrlVideoCapture
+    Private _CtrlViewFrames As CtrlViewFrames
     ''' <summary>
     ''' Starts True so the first return to the live tab while connected resumes sending, unless
     ''' leaving the live tab recorded otherwise.
     ''' </summary>
-    Private _VideoConference As VideoConference
-    Private _CtrlVideoCapture As CtrlVideoCapture
-    Private _CtrlViewFrames As CtrlViewFrames
     Private _WasTransmittingVideo As Boolean = True
 
     Public Sub Initialize(ByVal videoConference As VideoConference, ByVal showControlsWhenNotConnected As Boolean)

@@ -1,9 +1,9 @@
+''' <summary>
+''' The captured frames: thumbnails of the remote stills (VideoConference.RemoteFrameSessions),
+''' a large preview of the selected one, and Apply, which sends each accept/delete choice.
+''' </summary>
 Public Class CtrlViewFrames
 
-    ''' <summary>
-    ''' The captured frames: thumbnails of the remote stills (VideoConference.RemoteFrameSessions),
-    ''' a large preview of the selected one, and Apply, which sends each accept/delete choice.
-    ''' </summary>
     Public Class SelectionAppliedArgs
         Inherits EventArgs
 
