@@ -1603,7 +1603,6 @@ Public Class VideoConference
 
     ' SendCommand* Methods
 #Region " SendCommand* Methods "
-    ' SendCommand* Methods
     Public Sub Disconnect()
         If Not (_NetClient Is Nothing) Then
             _NetClient.Dispose()
