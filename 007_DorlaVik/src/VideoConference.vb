@@ -1920,14 +1920,10 @@ Public Class VideoConference
     ' Utility classes
 #Region " Utility classes "
     Private Function DTStamp() As String
-        Dim dte As DateTime = DateTime.Now
-        Dim dtestr As String = dte.ToString("yyyy/MM/dd HH:mm:ss.fff")
-        Return dtestr
+        Return DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss.fff")
     End Function
     Private Function StillFileName() As String
-        Dim dte As DateTime = DateTime.Now
-        Dim dtestr As String = "IMG" & dte.ToString("yyyyMMddHHmmssfff")
-        Return dtestr
+        Return "IMG" & DateTime.Now.ToString("yyyyMMddHHmmssfff")
     End Function
     Private Function GetId() As String
         Return Guid.NewGuid.ToString("N")
@@ -2145,12 +2141,10 @@ Public Class VideoConference
     End Function
 
     Private Function GetImageFromData(ByVal data As Byte()) As Image
-        Dim frameImage As Image
         Dim memStream As New MemoryStream()
         memStream.Write(data, 0, data.Length)
         memStream.Seek(0, SeekOrigin.Begin)
-        frameImage = Image.FromStream(memStream)
-        Return frameImage
+        Return Image.FromStream(memStream)
     End Function
 
     Private Sub ApplyFrameChoices(ByVal choices As String)
