@@ -225,18 +225,18 @@ Public Class frmConnection
 
                 ' Need to enable the EnbleAudio option, so that the audio 
                 ' buttons are shown
-                Dim sWhateverItWillBe As String
+                Dim deviceName As String
                 EnableAudio = True
-                sWhateverItWillBe = CType(ConfigFile.GetString("audio/device", ""), String)
+                deviceName = CType(ConfigFile.GetString("audio/device", ""), String)
                 ' An audio device configured as "None" disables the audio button for every
                 ' patient.
-                If sWhateverItWillBe = "None" Or c.SupportsVideoAudio = False Or c.hasAudio = False Then
+                If deviceName = "None" Or c.SupportsVideoAudio = False Or c.hasAudio = False Then
                     EnableAudio = False
                 End If
 
 
                 Dim EnableVideoControls As Boolean = True
-                sWhateverItWillBe = CType(ConfigFile.GetString("video/device", ""), String)
+                deviceName = CType(ConfigFile.GetString("video/device", ""), String)
                 If c.SupportsVideoAudio = False Or c.hasVideo = False Then
                     EnableVideoControls = False
                 End If
@@ -334,18 +334,18 @@ Public Class frmConnection
                     Dim ConfigFile As Object = SoConfigFile.ConfigFile.Instance()
 
                     Dim EnableAudioControls As Boolean = True
-                    Dim sWhateverItWillBe As String
-                    sWhateverItWillBe = CType(ConfigFile.GetString("audio/device", ""), String)
-                    If sWhateverItWillBe = "None" Or c.SupportsVideoAudio = False Or c.hasAudio = False Then
+                    Dim deviceName As String
+                    deviceName = CType(ConfigFile.GetString("audio/device", ""), String)
+                    If deviceName = "None" Or c.SupportsVideoAudio = False Or c.hasAudio = False Then
                         EnableAudioControls = False
                     End If
 
 
                     Dim EnableVideoControls As Boolean = True
-                    sWhateverItWillBe = CType(ConfigFile.GetString("video/device", ""), String)
+                    deviceName = CType(ConfigFile.GetString("video/device", ""), String)
                     ' In the context menu, a video device configured as "None" also disables
                     ' video.
-                    If sWhateverItWillBe = "None" Or c.SupportsVideoAudio = False Or c.hasVideo = False Then
+                    If deviceName = "None" Or c.SupportsVideoAudio = False Or c.hasVideo = False Then
                         EnableVideoControls = False
                     End If
 
