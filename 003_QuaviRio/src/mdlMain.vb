@@ -655,10 +655,10 @@ Module mdlMain
                     Vital_Limits.Limits = v.Value
 
                 Case "LIMITSEDIT"
-                    Dim VitalLimits As New eLimit
-                    VitalLimits.Limits = v.Value
+                    Dim launcher As New LimitsEditLauncher
+                    launcher.Limits = v.Value
 
-                    Dim WorkerT As New Threading.Thread(AddressOf VitalLimits.StartLimitEdit)
+                    Dim WorkerT As New Threading.Thread(AddressOf launcher.StartLimitEdit)
                     WorkerT.Name = "QuaviRio StartLimitEdit"
                     WorkerT.Start()
 

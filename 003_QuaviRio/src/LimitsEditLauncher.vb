@@ -1,4 +1,4 @@
-Public Class eLimit
+Public Class LimitsEditLauncher
     Public Limits As String
     ''' <summary>
     ''' Modal; returns only after the limits dialog, owned by frm_Conlist, closes.
