@@ -23,7 +23,7 @@ Public Class VitalLimits
             xn = xd.Item("LIMITS")
             For Each ln As Xml.XmlNode In xn.ChildNodes
                 If ln.NodeType = Xml.XmlNodeType.Element Then
-                    items(ln.Name) = New limits(ln.Name, ln.Item("LOW").InnerText, ln.Item("HIGH").InnerText)
+                    items(ln.Name) = New VitalLimit(ln.Name, ln.Item("LOW").InnerText, ln.Item("HIGH").InnerText)
                 End If
             Next
             If xn.Attributes.ItemOf("FLD_ID") IsNot Nothing Then
@@ -47,9 +47,9 @@ Public Class VitalLimits
     ''' <summary>
     ''' The limits of one vital by its element name, or Nothing if the XML has none.
     ''' </summary>
-    Default Public ReadOnly Property Item(ByVal Key As String) As limits
+    Default Public ReadOnly Property Item(ByVal Key As String) As VitalLimit
         Get
-            Return CType(mvar_Items(Key), limits)
+            Return CType(mvar_Items(Key), VitalLimit)
         End Get
     End Property
 End Class

@@ -13,7 +13,7 @@ Public Class frmLimits
         Dim xd As System.Xml.XmlDocument
         Dim xnoL As System.Xml.XmlNode
         Dim xn As System.Xml.XmlNode
-        Dim lm As limits
+        Dim lm As VitalLimit
 
         ' lm refers to the stored entry, so setting its values updates hlimits. Load makes sure
         ' all six keys exist.
@@ -86,7 +86,7 @@ Public Class frmLimits
     End Sub
 
     Private Sub frmLimits_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim lm As limits
+        Dim lm As VitalLimit
         prop.Properties.Add(New PropertyT.PropertySpec("SPO2 Min", GetType(Int32), "SPO2", "", 101))
         prop.Properties.Add(New PropertyT.PropertySpec("SPO2 Max", GetType(Int32), "SPO2", "", 90))
 
@@ -112,7 +112,7 @@ Public Class frmLimits
             prop.Item("SPO2 Min") = lm.MinValue
             prop.Item("SPO2 Max") = lm.MaxValue
         Else
-            hlimits.Add("SPO2", New limits("SPO2", 0, 0))
+            hlimits.Add("SPO2", New VitalLimit("SPO2", 0, 0))
         End If
 
         lm = hlimits.Item("PP")
@@ -120,7 +120,7 @@ Public Class frmLimits
             prop.Item("PP Min") = lm.MinValue
             prop.Item("PP Max") = lm.MaxValue
         Else
-            hlimits.Add("PP", New limits("PP", 0, 0))
+            hlimits.Add("PP", New VitalLimit("PP", 0, 0))
         End If
 
         lm = hlimits.Item("HR")
@@ -128,7 +128,7 @@ Public Class frmLimits
             prop.Item("HR Min") = lm.MinValue
             prop.Item("HR Max") = lm.MaxValue
         Else
-            hlimits.Add("HR", New limits("HR", 0, 0))
+            hlimits.Add("HR", New VitalLimit("HR", 0, 0))
         End If
 
         lm = hlimits.Item("Systolic")
@@ -136,7 +136,7 @@ Public Class frmLimits
             prop.Item("Systolic Min") = lm.MinValue
             prop.Item("Systolic Max") = lm.MaxValue
         Else
-            hlimits.Add("Systolic", New limits("Systolic", 0, 0))
+            hlimits.Add("Systolic", New VitalLimit("Systolic", 0, 0))
         End If
 
         lm = hlimits.Item("Diastolic")
@@ -144,7 +144,7 @@ Public Class frmLimits
             prop.Item("Diastolic Min") = lm.MinValue
             prop.Item("Diastolic Max") = lm.MaxValue
         Else
-            hlimits.Add("Diastolic", New limits("Diastolic", 0, 0))
+            hlimits.Add("Diastolic", New VitalLimit("Diastolic", 0, 0))
         End If
 
         lm = hlimits.Item("Mean")
@@ -152,7 +152,7 @@ Public Class frmLimits
             prop.Item("Mean Min") = lm.MinValue
             prop.Item("Mean Max") = lm.MaxValue
         Else
-            hlimits.Add("Mean", New limits("Mean", 0, 0))
+            hlimits.Add("Mean", New VitalLimit("Mean", 0, 0))
         End If
 
         ' Assigned last so the grid shows the loaded values.
@@ -169,11 +169,11 @@ Public Class frmLimits
         ' The root must be LIMITS and each child needs LOW and HIGH, or a null reference follows.
         mxd.LoadXml(mylimits)
         Dim xno As System.Xml.XmlNode, ln As System.Xml.XmlNode
-        Dim mylim As limits
+        Dim mylim As VitalLimit
         xno = mxd.Item("LIMITS")
         For Each ln In xno
             If Not ln Is Nothing Then
-                mylim = New limits(ln.Name, ln.Item("LOW").InnerText, ln.Item("HIGH").InnerText)
+                mylim = New VitalLimit(ln.Name, ln.Item("LOW").InnerText, ln.Item("HIGH").InnerText)
                 ' Hashtable.Add throws if two children share a name.
                 hlimits.Add(mylim.Name, mylim)
             End If

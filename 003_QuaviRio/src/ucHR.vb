@@ -17,7 +17,7 @@ Public Class ucHR
         End Set
     End Property
 
-    Public Sub LimitsAdd(ByVal Key As String, ByVal Val As limits)
+    Public Sub LimitsAdd(ByVal Key As String, ByVal Val As VitalLimit)
         ' Adding an existing key replaces its limits.
         If (LimitTable.ContainsKey(Key)) Then
             LimitTable(Key) = Val
@@ -36,7 +36,7 @@ Public Class ucHR
         ' Without limits for the key, the colour is left unchanged.
         If Not (LimitTable.ContainsKey(Key)) Then Exit Sub
 
-        Dim val As limits
+        Dim val As VitalLimit
         val = LimitTable(Key)
 
         Dim Result As Double

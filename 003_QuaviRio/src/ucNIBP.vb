@@ -69,7 +69,7 @@ Public Class ucNIBP
     ''' A repeated key replaces the earlier limits. The hidden label shows the maximum first, so
     ''' "140 70".
     ''' </summary>
-    Public Sub LimitsAdd(ByVal Key As String, ByVal Val As limits)
+    Public Sub LimitsAdd(ByVal Key As String, ByVal Val As VitalLimit)
         If LimitTable.ContainsKey(Key) Then
             LimitTable.Item(Key) = Val
         Else
@@ -92,7 +92,7 @@ Public Class ucNIBP
     ''' </summary>
     Public Sub SetAlert(ByVal Key As String, ByRef Obj As Object, ByVal Value As String)
         If LimitTable.ContainsKey(Key) Then
-            Dim Aux As limits = LimitTable.Item(Key)
+            Dim Aux As VitalLimit = LimitTable.Item(Key)
             Dim value01 As Double
             ' Text that is not a number, such as "---", resets the colour to the default.
             If Double.TryParse(Value, value01) Then

@@ -17,7 +17,7 @@ Public Class ucSPO2
         End Set
     End Property
 
-    Public Sub LimitsAdd(ByVal Key As String, ByVal Val As limits)
+    Public Sub LimitsAdd(ByVal Key As String, ByVal Val As VitalLimit)
         If LimitTable.ContainsKey(Key) Then
             LimitTable(Key) = Val
         Else
@@ -33,7 +33,7 @@ Public Class ucSPO2
     Sub SetAlert(ByVal Key As String, ByRef Obj As Object, ByVal Value As String)
         If Not LimitTable.ContainsKey(Key) Then Exit Sub
 
-        Dim val As limits = LimitTable(Key)
+        Dim val As VitalLimit = LimitTable(Key)
         Dim Result As Double
         If Double.TryParse(Value, Result) Then
             If Result < val.MinValue Or Result > val.MaxValue Then

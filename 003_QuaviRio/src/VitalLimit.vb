@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Public Class limits
+Public Class VitalLimit
     Private mvar_MaxValue As Double 'local copy
     Private mvar_MinValue As Double 'local copy
     Private mvar_Name As String 'local copy
