@@ -92,12 +92,12 @@ Public Class ucNIBP
     ''' </summary>
     Public Sub SetAlert(ByVal Key As String, ByRef Obj As Object, ByVal Value As String)
         If LimitTable.ContainsKey(Key) Then
-            Dim Aux As VitalLimit = LimitTable.Item(Key)
-            Dim value01 As Double
+            Dim limit As VitalLimit = LimitTable.Item(Key)
+            Dim reading As Double
             ' Text that is not a number, such as "---", resets the colour to the default.
-            If Double.TryParse(Value, value01) Then
+            If Double.TryParse(Value, reading) Then
                 ' Both bounds are inclusive: with limits 70 to 140, 140 is green and 141 is red.
-                If Aux.MinValue > value01 OrElse Aux.MaxValue < value01 Then
+                If limit.MinValue > reading OrElse limit.MaxValue < reading Then
                     Obj.ForeColor = Color.Red
                 Else
                     Obj.ForeColor = Color.Green
