@@ -132,8 +132,8 @@ Public Class frmConnection
     End Sub
 
     Public Sub UpdatePList()
-        ' Assigning a sorter sorts the list immediately. Column 1 is VisibleId.
-        lvPatients.ListViewItemSorter = New UtilClass.ListViewItemComparer(1)
+        ' Assigning a sorter sorts the list immediately.
+        lvPatients.ListViewItemSorter = New UtilClass.ListViewItemComparer(PatientListColumns.VisibleId)
     End Sub
 
     Private Sub frmConnection_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing

@@ -514,12 +514,12 @@ Module mdlMain
                                     End If
 
                                 Case "OFF"
-                                    lvItem.SubItems(2).Text = "Disconnecting"
-                                    lvItem.SubItems(3).Text = String.Empty
-                                    lvItem.SubItems(4).Text = String.Empty
-                                    lvItem.SubItems(5).Text = String.Empty
-                                    lvItem.SubItems(6).Text = String.Empty
-                                    lvItem.SubItems(7).Text = String.Empty
+                                    lvItem.SubItems(frmConnection.PatientListColumns.ConnectTime).Text = "Disconnecting"
+                                    lvItem.SubItems(frmConnection.PatientListColumns.InMediaSession).Text = String.Empty
+                                    lvItem.SubItems(frmConnection.PatientListColumns.InEcgSession).Text = String.Empty
+                                    lvItem.SubItems(frmConnection.PatientListColumns.InStethSession).Text = String.Empty
+                                    lvItem.SubItems(frmConnection.PatientListColumns.ReceivingData).Text = String.Empty
+                                    lvItem.SubItems(frmConnection.PatientListColumns.ConnectionSpeed).Text = String.Empty
 
                                     If lvItem.Selected Then
                                         frm_Conlist.DisconnectPatientWindows()
@@ -529,20 +529,20 @@ Module mdlMain
                                     TLen = CLng(node("FILE")("T").InnerText)
                                     FLen = CLng(node("FILE")("C").InnerText)
                                     If ci.PendingFilesCount > 0 Then
-                                        lvItem.SubItems(6).Text = String.Format("{0} Files - {1:###}%", ci.PendingFilesCount, (FLen / TLen) * 100)
+                                        lvItem.SubItems(frmConnection.PatientListColumns.ReceivingData).Text = String.Format("{0} Files - {1:###}%", ci.PendingFilesCount, (FLen / TLen) * 100)
                                     Else
-                                        lvItem.SubItems(6).Text = String.Format("{0:###}%", (FLen / TLen) * 100)
+                                        lvItem.SubItems(frmConnection.PatientListColumns.ReceivingData).Text = String.Format("{0:###}%", (FLen / TLen) * 100)
                                     End If
 
                                 Case "UPLOADED"
                                     If ci.PendingFilesCount > 0 Then
-                                        lvItem.SubItems(6).Text = ci.PendingFilesCount & " Pending"
+                                        lvItem.SubItems(frmConnection.PatientListColumns.ReceivingData).Text = ci.PendingFilesCount & " Pending"
                                     Else
-                                        lvItem.SubItems(6).Text = String.Empty
+                                        lvItem.SubItems(frmConnection.PatientListColumns.ReceivingData).Text = String.Empty
                                     End If
 
                                 Case "CONFERENCE"
-                                    lvItem.SubItems(6).Text = String.Empty
+                                    lvItem.SubItems(frmConnection.PatientListColumns.ReceivingData).Text = String.Empty
 
                             End Select
 
@@ -713,49 +713,49 @@ Module mdlMain
 
     Private Sub UpdateConnectionInfo(ByVal lvItem As ListViewItem, ByVal ci As ConnectionInfo)
 
-        lvItem.SubItems(1).Text = ci.FolderInfo.VisibleId
-        lvItem.SubItems(2).Text = ci.ConnectedTimeString
+        lvItem.SubItems(frmConnection.PatientListColumns.VisibleId).Text = ci.FolderInfo.VisibleId
+        lvItem.SubItems(frmConnection.PatientListColumns.ConnectTime).Text = ci.ConnectedTimeString
 
         If ci.InAudioConference Or ci.InVideoConference Then
-            lvItem.SubItems(3).Text = "Yes"
+            lvItem.SubItems(frmConnection.PatientListColumns.InMediaSession).Text = "Yes"
         Else
-            lvItem.SubItems(3).Text = "No"
+            lvItem.SubItems(frmConnection.PatientListColumns.InMediaSession).Text = "No"
         End If
 
         If ci.SupportsVitals = False Then
-            lvItem.SubItems(4).Text = "N/A"
+            lvItem.SubItems(frmConnection.PatientListColumns.InEcgSession).Text = "N/A"
         Else
             If ci.InVitalSession Then
-                lvItem.SubItems(4).Text = "Yes"
+                lvItem.SubItems(frmConnection.PatientListColumns.InEcgSession).Text = "Yes"
             Else
-                lvItem.SubItems(4).Text = "No"
+                lvItem.SubItems(frmConnection.PatientListColumns.InEcgSession).Text = "No"
             End If
         End If
 
         If ci.SupportsSteth = False Then
-            lvItem.SubItems(5).Text = "N/A"
+            lvItem.SubItems(frmConnection.PatientListColumns.InStethSession).Text = "N/A"
         Else
             If ci.InStethSession Then
-                lvItem.SubItems(5).Text = "Yes"
+                lvItem.SubItems(frmConnection.PatientListColumns.InStethSession).Text = "Yes"
             Else
-                lvItem.SubItems(5).Text = "No"
+                lvItem.SubItems(frmConnection.PatientListColumns.InStethSession).Text = "No"
             End If
         End If
 
         If ci.PendingFilesCount > 0 Then
-            lvItem.SubItems(6).Text = ci.PendingFilesCount & " Pending"
+            lvItem.SubItems(frmConnection.PatientListColumns.ReceivingData).Text = ci.PendingFilesCount & " Pending"
         Else
-            lvItem.SubItems(6).Text = String.Empty
+            lvItem.SubItems(frmConnection.PatientListColumns.ReceivingData).Text = String.Empty
         End If
 
         If ci.TestingBandwidth Then
-            lvItem.SubItems(7).Text = "Testing..."
+            lvItem.SubItems(frmConnection.PatientListColumns.ConnectionSpeed).Text = "Testing..."
         Else
-            lvItem.SubItems(7).Text = ci.ConnectionBytesPerSecondString
+            lvItem.SubItems(frmConnection.PatientListColumns.ConnectionSpeed).Text = ci.ConnectionBytesPerSecondString
         End If
 
-        lvItem.SubItems(8).Text = ci.MachineName
-        lvItem.SubItems(9).Text = ci.UserSiteName
+        lvItem.SubItems(frmConnection.PatientListColumns.MachineName).Text = ci.MachineName
+        lvItem.SubItems(frmConnection.PatientListColumns.UserSiteName).Text = ci.UserSiteName
 
     End Sub
     Public Function GetConnectionInfoByConnectionId(ByVal connectionId) As ConnectionInfo
