@@ -59,8 +59,8 @@ Public Class frmConnection
             ConfigFile = SoConfigFile.ConfigFile.Instance()
             ' The position keys must match the ones written in frmConnection_Closing exactly, or
             ' the saved position is never read back.
-            Me.Left = CInt(ConfigFile.GetInteger("mainWindowsPos/x", CInt(Me.Left)))
-            Me.Top = CInt(ConfigFile.GetInteger("mainWindowPos/y", CInt(Me.Top)))
+            Me.Left = ConfigFile.GetInteger("mainWindowsPos/x", Me.Left)
+            Me.Top = ConfigFile.GetInteger("mainWindowPos/y", Me.Top)
             ' Compared against ConnectionBytesPerSecond, so the default of 2000 means bytes per
             ' second.
             Me._MinVideoBandwidth = ConfigFile.GetInteger("video/minVideoBandwidth", 2000)
@@ -227,7 +227,7 @@ Public Class frmConnection
                 ' buttons are shown
                 Dim deviceName As String
                 EnableAudio = True
-                deviceName = CType(ConfigFile.GetString("audio/device", ""), String)
+                deviceName = ConfigFile.GetString("audio/device", "")
                 ' An audio device configured as "None" disables the audio button for every
                 ' patient.
                 If deviceName = "None" Or c.SupportsVideoAudio = False Or c.hasAudio = False Then
@@ -236,7 +236,7 @@ Public Class frmConnection
 
 
                 Dim EnableVideoControls As Boolean = True
-                deviceName = CType(ConfigFile.GetString("video/device", ""), String)
+                deviceName = ConfigFile.GetString("video/device", "")
                 If c.SupportsVideoAudio = False Or c.hasVideo = False Then
                     EnableVideoControls = False
                 End If
@@ -335,14 +335,14 @@ Public Class frmConnection
 
                     Dim EnableAudioControls As Boolean = True
                     Dim deviceName As String
-                    deviceName = CType(ConfigFile.GetString("audio/device", ""), String)
+                    deviceName = ConfigFile.GetString("audio/device", "")
                     If deviceName = "None" Or c.SupportsVideoAudio = False Or c.hasAudio = False Then
                         EnableAudioControls = False
                     End If
 
 
                     Dim EnableVideoControls As Boolean = True
-                    deviceName = CType(ConfigFile.GetString("video/device", ""), String)
+                    deviceName = ConfigFile.GetString("video/device", "")
                     ' In the context menu, a video device configured as "None" also disables
                     ' video.
                     If deviceName = "None" Or c.SupportsVideoAudio = False Or c.hasVideo = False Then
@@ -695,12 +695,12 @@ Public Class frmConnection
         ' You can also specify an additional Querystring parameter "jumpout=[true|false]" to change the launching of the ClickOnce app when the page loads.
         ' A value of true indicates that the ClickOnce app will attempt to start automatically upon page load.
 
-        Dim ZoomButton As HtmlElement = CType(ZoomWebBrowser.Document.GetElementById("ClickOnceLaunch"), HtmlElement)
+        Dim ZoomButton As HtmlElement = ZoomWebBrowser.Document.GetElementById("ClickOnceLaunch")
         ' If the launch element is missing, the page is reloaded with the check query up to 6
         ' times. The 7th miss opens targetURL in the default handler, and later misses do nothing.
         If ZoomButton Is Nothing Then
             If ZoomWebBrowserTryCount < 6 Then
-                Dim theTar As String = CType(ZoomWebBrowser.Url.AbsoluteUri, String) & "?status=check&jumpout=true"
+                Dim theTar As String = ZoomWebBrowser.Url.AbsoluteUri & "?status=check&jumpout=true"
                 ZoomWebBrowserTryCount += 1
                 ZoomWebBrowser.Navigate(theTar)
             ElseIf ZoomWebBrowserTryCount = 6 Then

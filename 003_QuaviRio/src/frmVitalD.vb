@@ -419,7 +419,7 @@ Public Class frmVitalD
                         UpdateButtons()
 
                     Case "STARTRECG"
-                        btnRecord.BackColor = Color.FromArgb(CInt(255), CInt(128), CInt(128))
+                        btnRecord.BackColor = Color.FromArgb(255, 128, 128)
                     Case "STOPRECG"
                         btnRecord.BackColor = System.Drawing.SystemColors.Control
                         btnRecord.UseVisualStyleBackColor = True
@@ -625,7 +625,7 @@ Public Class frmVitalD
             Case "FOLDERCHANGE"
                 FolderChange(lv.Value)
             Case "RECORDING"
-                btnRecord.BackColor = Color.FromArgb(CInt(255), CInt(128), CInt(128))
+                btnRecord.BackColor = Color.FromArgb(255, 128, 128)
 
             Case "RECORDED"
                 btnRecord.BackColor = System.Drawing.SystemColors.Control
@@ -1448,7 +1448,7 @@ Public Class frmVitalD
                 chkTransmitting.UseVisualStyleBackColor = True
                 chkTransmitting.Text = "Stop ECG"
             ElseIf transmitting Then
-                chkTransmitting.BackColor = Color.FromArgb(CInt(255), CInt(128), CInt(128))
+                chkTransmitting.BackColor = Color.FromArgb(255, 128, 128)
                 chkTransmitting.Text = "Stop ECG"
             Else
                 chkTransmitting.BackColor = System.Drawing.SystemColors.Control

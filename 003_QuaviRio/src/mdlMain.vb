@@ -1061,19 +1061,19 @@ Module mdlMain
 
                 Case "ECGLEAD"
                     Select Case e.Parameters
-                        Case CStr(10)
+                        Case "10"
                             frVitalD.SelectLead(frVitalD.rbI)
-                        Case CStr(11)
+                        Case "11"
                             frVitalD.SelectLead(frVitalD.rbII)
-                        Case CStr(12)
+                        Case "12"
                             frVitalD.SelectLead(frVitalD.rbIII)
-                        Case CStr(13)
+                        Case "13"
                             frVitalD.SelectLead(frVitalD.rbVL)
-                        Case CStr(14)
+                        Case "14"
                             frVitalD.SelectLead(frVitalD.rbVF)
-                        Case CStr(15)
+                        Case "15"
                             frVitalD.SelectLead(frVitalD.rbVR)
-                        Case CStr(16)
+                        Case "16"
                             frVitalD.SelectLead(frVitalD.rbV1)
                     End Select
                 Case "ECGSTREAM"
