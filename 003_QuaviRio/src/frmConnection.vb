@@ -667,7 +667,7 @@ Public Class frmConnection
                 ' Each value goes through QuoteArgument so that spaces or quotes inside the key,
                 ' secret or URL cannot split or merge arguments.
                 info.Arguments = "Join " & QuoteArgument(ConnectonInfo.ExtConfSDKKey) & " " & QuoteArgument(ConnectonInfo.ExtConfSDKSecret) & " " & QuoteArgument(targetURL)
-                Dim cmd As Process = Process.Start(info)
+                Process.Start(info)
             End If
         End If
 
@@ -705,7 +705,7 @@ Public Class frmConnection
                 ZoomWebBrowser.Navigate(theTar)
             ElseIf ZoomWebBrowserTryCount = 6 Then
                 ZoomWebBrowserTryCount += 1
-                Dim zoomProc As Process = System.Diagnostics.Process.Start(targetURL)
+                System.Diagnostics.Process.Start(targetURL)
             End If
         Else
             ' A found button resets the retry budget for the next meeting.

@@ -166,7 +166,7 @@ Module mdlMain
             updateinfo.WindowStyle = ProcessWindowStyle.Normal
 
             Try
-                Dim updateexec As Process = Process.Start(updateinfo)
+                Process.Start(updateinfo)
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try

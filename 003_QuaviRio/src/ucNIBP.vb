@@ -56,8 +56,7 @@ Public Class ucNIBP
                 Exit Sub
             End If
             If Net_Client.IsConnected Then
-                Dim cout As String = "<STARTNIBP></STARTNIBP>"
-                Net_Client.SendCommand("CLIENTCOMMAND", info.Key, System.Text.Encoding.Default.GetBytes(cout))
+                Net_Client.SendCommand("CLIENTCOMMAND", info.Key, System.Text.Encoding.Default.GetBytes("<STARTNIBP></STARTNIBP>"))
                 ' Stays disabled until StartNIBP sets it True again.
                 btnStartNIBP.Enabled = False
             End If
