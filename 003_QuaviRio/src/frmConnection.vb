@@ -71,13 +71,13 @@ Public Class frmConnection
             AddHandler MsgTimer.Tick, AddressOf Me.MessageLoop
             MsgTimer.Enabled = True
 
-            TSBVitals.Image = My.Resources.HealthResorce.vitals_normal
-            TSBVideo.Image = My.Resources.HealthResorce.video_normal
-            TSBAudio.Image = My.Resources.HealthResorce.audio_normal
-            TSBStethoscope.Image = My.Resources.HealthResorce.stethoscope_normal
-            TSBDownLoad.Image = My.Resources.HealthResorce.download_normal
-            TSBHungUp.Image = My.Resources.HealthResorce.disconnect_normal
-            TSBVidConf.Image = My.Resources.HealthResorce.videoconf_normal
+            TSBVitals.Image = My.Resources.HealthResource.vitals_normal
+            TSBVideo.Image = My.Resources.HealthResource.video_normal
+            TSBAudio.Image = My.Resources.HealthResource.audio_normal
+            TSBStethoscope.Image = My.Resources.HealthResource.stethoscope_normal
+            TSBDownLoad.Image = My.Resources.HealthResource.download_normal
+            TSBHungUp.Image = My.Resources.HealthResource.disconnect_normal
+            TSBVidConf.Image = My.Resources.HealthResource.videoconf_normal
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, "Second Opinion Vital Doctor")
         End Try
@@ -250,9 +250,9 @@ Public Class frmConnection
                 TSBAudio.Enabled = PatientExists And EnableVideo And EnableAudio
                 TSBStethoscope.Enabled = PatientExists And SoSteth.SoSteth.IsAvailable And c.SupportsSteth And c.hasSteth
                 If mdlMain.Stethoscope.IsOpen Then
-                    TSBStethoscope.Image = My.Resources.HealthResorce.stethoscope_clicked
+                    TSBStethoscope.Image = My.Resources.HealthResource.stethoscope_clicked
                 Else
-                    TSBStethoscope.Image = My.Resources.HealthResorce.stethoscope_normal
+                    TSBStethoscope.Image = My.Resources.HealthResource.stethoscope_normal
                 End If
                 TSBStethoscope.Checked = mdlMain.Stethoscope.IsOpen
                 ' The toolbar hang-up is enabled for any tagged row, even when PatientExists is
@@ -273,7 +273,7 @@ Public Class frmConnection
                 TSBAudio.Enabled = False
                 TSBStethoscope.Enabled = False
                 TSBStethoscope.Checked = False
-                TSBStethoscope.Image = My.Resources.HealthResorce.stethoscope_normal
+                TSBStethoscope.Image = My.Resources.HealthResource.stethoscope_normal
                 TSBHungUp.Enabled = False
                 TSBVidConf.Enabled = False
             End If
@@ -406,11 +406,11 @@ Public Class frmConnection
             FolderContainer.Add(frAud)
             frAud.MdiParent = Me.MdiParent
             frAud.Show()
-            TSBAudio.Image = My.Resources.HealthResorce.audiooff_normal
+            TSBAudio.Image = My.Resources.HealthResource.audiooff_normal
         Else
             frAud.Close()
             frAud = Nothing
-            TSBAudio.Image = My.Resources.HealthResorce.audio_normal
+            TSBAudio.Image = My.Resources.HealthResource.audio_normal
         End If
     End Sub
 
@@ -421,7 +421,7 @@ Public Class frmConnection
         End If
         If Object.ReferenceEquals(frAud, sender) = True Then
             frAud = Nothing
-            TSBAudio.Image = My.Resources.HealthResorce.audio_normal
+            TSBAudio.Image = My.Resources.HealthResource.audio_normal
         End If
         If Object.ReferenceEquals(frVitalD, sender) = True Then
             frVitalD = Nothing
@@ -475,7 +475,7 @@ Public Class frmConnection
     Private Sub TSBAudio_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSBAudio.EnabledChanged
         ' Any change of enabled state resets the image, dropping the audio-off image set by
         ' miAudConf_Click.
-        TSBAudio.Image = My.Resources.HealthResorce.audio_normal
+        TSBAudio.Image = My.Resources.HealthResource.audio_normal
     End Sub
 
     Private Sub TSBStethoscope_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBStethoscope.Click

@@ -109,12 +109,12 @@ Public Class frmMDI
 
             Call updateDocManButton(Me)
 
-            TSBVidSet.Image = My.Resources.HealthResorce.configure_normal
+            TSBVidSet.Image = My.Resources.HealthResource.configure_normal
 
 
             ' The designer hides the logo; the net effect here is to make it visible.
             TSBLogo.Visible = False : TSBLogo.Visible = True
-            TSBLogo.Image = My.Resources.HealthResorce.MivoZo
+            TSBLogo.Image = My.Resources.HealthResource.MivoZo
 
             System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
 
@@ -252,11 +252,11 @@ Public Class frmMDI
             Me.BeginInvoke(d)
         Else
             If Not Net_Client Is Nothing AndAlso Net_Client.IsConnected Then
-                tsbConnect.Image = My.Resources.HealthResorce.serverdisconnect_normal
+                tsbConnect.Image = My.Resources.HealthResource.serverdisconnect_normal
                 tsbConnect.Enabled = True
                 tsbConnect.ToolTipText = "Disconnect"
             Else
-                tsbConnect.Image = My.Resources.HealthResorce.serverconnect_normal
+                tsbConnect.Image = My.Resources.HealthResource.serverconnect_normal
                 tsbConnect.Enabled = True
                 tsbConnect.ToolTipText = "Connect"
 

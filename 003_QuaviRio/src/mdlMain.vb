@@ -848,10 +848,10 @@ Module mdlMain
         Dim cfg = SoConfigFile.ConfigFile.Instance()
         LoginType = cfg.GetString("connection/LoginType", "Professional")
         If LoginType = "Professional" Then
-            MDI.TSBManager.Image = My.Resources.HealthResorce.dm_normal
+            MDI.TSBManager.Image = My.Resources.HealthResource.dm_normal
             MDI.TSBManager.Text = "Launch Northwind Medical Document Manager"
         ElseIf LoginType = "Enterprise" Then
-            MDI.TSBManager.Image = My.Resources.HealthResorce.enterprise_normal
+            MDI.TSBManager.Image = My.Resources.HealthResource.enterprise_normal
             MDI.TSBManager.Text = "Launch Northwind Medical Enterprise"
         End If
 

@@ -64,7 +64,7 @@ Namespace My.Resources
     <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0"),  _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
-    Friend Class HealthResorce
+    Friend Class HealthResource
         
         Private Shared resourceMan As Global.System.Resources.ResourceManager
         
@@ -82,7 +82,7 @@ Namespace My.Resources
         Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("QuaviRio.HealthResorce", GetType(HealthResorce).Assembly)
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("QuaviRio.HealthResource", GetType(HealthResource).Assembly)
                     resourceMan = temp
                 End If
                 Return resourceMan
