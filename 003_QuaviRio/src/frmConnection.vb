@@ -100,7 +100,7 @@ Public Class frmConnection
         Select Case MessageObject.Text
             Case "CONNECT" : Connect(CStr(MessageObject.Value))
             Case "VITALDATA" : VitalUpdate(CStr(MessageObject.Value))
-            Case "DISCONNECT" : Disconect(CStr(MessageObject.Value))
+            Case "DISCONNECT" : Disconnect(CStr(MessageObject.Value))
             Case "FOLDERSELECTED" : ChangeFolder(CStr(MessageObject.Value))
             Case "SETTINGS"
         End Select
@@ -119,7 +119,7 @@ Public Class frmConnection
         End If
     End Sub
 
-    Public Sub Disconect(ByVal Key As String)
+    Public Sub Disconnect(ByVal Key As String)
 
     End Sub
 

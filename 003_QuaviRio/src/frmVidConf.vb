@@ -86,7 +86,7 @@ Public Class frmVidConf
     Private Sub btnVidSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
-    Sub Disconect(ByVal Key As String)
+    Sub Disconnect(ByVal Key As String)
         FolderChange(Nothing)
     End Sub
     ''' <summary>

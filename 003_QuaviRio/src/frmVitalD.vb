@@ -632,7 +632,7 @@ Public Class frmVitalD
                 btnRecord.UseVisualStyleBackColor = True
 
             Case "DISCONNECT"
-                Disconect(lv.Value)
+                Disconnect(lv.Value)
 
         End Select
         lv = Nothing
@@ -677,7 +677,7 @@ Public Class frmVitalD
             _InSelectLead = False
         End Try
     End Sub
-    Public Sub Disconect(ByVal Key As String)
+    Public Sub Disconnect(ByVal Key As String)
         Call FolderChange(Nothing)
     End Sub
     ''' <summary>
