@@ -2,7 +2,7 @@ using System.Windows.Forms;
 
 namespace FENRALIX
 {
-    internal class SomeClass : Control
+    internal class DummyControl : Control
     {
         /// <summary>
         /// Always returns 1, whatever the control's state.
