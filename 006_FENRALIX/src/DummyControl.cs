@@ -9,8 +9,7 @@ namespace FENRALIX
         /// </summary>
         public int dummy()
         {
-            int i = 1;
-            return i;
+            return 1;
         }
     }
 }
