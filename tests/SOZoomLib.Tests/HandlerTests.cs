@@ -63,19 +63,22 @@ namespace SOZoomLib.Tests
         {
             TextWriter console = Console.Out;
             StringWriter output = new StringWriter();
-            Console.SetOut(TextWriter.Synchronized(output));
+            // the SDK's callbacks write from another thread: read under the writer's own lock
+            TextWriter synchronizedOutput = TextWriter.Synchronized(output);
+            Func<string> written = () => { lock (synchronizedOutput) return output.ToString(); };
+            Console.SetOut(synchronizedOutput);
             try
             {
                 dynamic sdk = Microsoft.VisualBasic.Interaction.CreateObject("SOZoomLib.SDK", "");
                 Assert.True(sdk.JoinMeeting("KEY", "SECRET", link));
-                for (int i = 0; i < 600 && !output.ToString().Contains("Join meetingNumber=" + number); i++)
+                for (int i = 0; i < 600 && !written().Contains("Join meetingNumber=" + number); i++)
                     Thread.Sleep(100);
             }
             finally
             {
                 Console.SetOut(console);
             }
-            Assert.Contains("Join meetingNumber=" + number, output.ToString());
+            Assert.Contains("Join meetingNumber=" + number, written());
         }
     }
 }
